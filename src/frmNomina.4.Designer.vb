@@ -1,0 +1,4 @@
+Partial Class frmNomina
+    Inherits System.Windows.Forms.Form
+
+End Class
