@@ -236,7 +236,7 @@ Partial Public Class frmFacturacion
     ''' Only a GENERAL terminal makes matriz and sucursal mutually exclusive; CENTRAL and SUCURSAL
     ''' leave the checkboxes alone.
     ''' </summary>
-    Private Sub chkMatriz_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkMatriz_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMatriz.CheckedChanged
         'MATRIZ
         If strTerminal = "CENTRAL" Then
         ElseIf strTerminal = "SUCURSAL" Then
@@ -257,7 +257,7 @@ Partial Public Class frmFacturacion
         End If
     End Sub
 
-    Private Sub chkSucursal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkSucursal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSucursal.CheckedChanged
         ' The branch list is reloaded before the terminal check, so even CENTRAL gets a fresh list
         ' with nothing selected.
         cargar_sucursales()
@@ -315,7 +315,7 @@ Partial Public Class frmFacturacion
         End Try
     End Sub
 
-    Private Sub cboExpedicionSucursal_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboExpedicionSucursal_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboExpedicionSucursal.SelectedIndexChanged
         ' Creamos los objetos necesarios para acceder a la BD
         Dim conexionSQL As New MySqlConnection
         Dim comandoSQL As New MySqlCommand
@@ -412,7 +412,7 @@ Partial Public Class frmFacturacion
         bolCalcular = True
     End Sub
 
-    Private Sub txtPropinaPor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtPropinaPor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPropinaPor.KeyPress
         ' Only digits and backspace (Chr(8)) are accepted, so the percentage cannot take a decimal
         ' point. Any other character is blanked out.
         If InStr(1, "0123456789" & Chr(8), e.KeyChar) = 0 Then
@@ -420,14 +420,14 @@ Partial Public Class frmFacturacion
         End If
     End Sub
 
-    Private Sub txtImportePropina_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtImportePropina_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtImportePropina.KeyPress
         ' The tip amount also accepts a decimal point.
         If InStr(1, "0123456789." & Chr(8), e.KeyChar) = 0 Then
             e.KeyChar = ""
         End If
     End Sub
 
-    Private Sub txtPropinaPor_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtPropinaPor_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPropinaPor.TextChanged
         ' Empty text is replaced with 0. That raises TextChanged again, and the second pass does
         ' the calculation, so nothing is computed from empty text.
         If txtPropinaPor.Text = "" Then
@@ -440,7 +440,7 @@ Partial Public Class frmFacturacion
         End If
     End Sub
 
-    Private Sub txtImportePropina_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtImportePropina_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtImportePropina.TextChanged
         If txtImportePropina.Text = "" Then
             ' As above, empty becomes 0 and the nested event does the work.
             txtImportePropina.Text = 0
@@ -452,7 +452,7 @@ Partial Public Class frmFacturacion
         End If
     End Sub
 
-    Private Sub chkPropina_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPropina_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPropina.CheckedChanged
         If chkPropina.CheckState = CheckState.Checked Then
             ' Setting the percentage cascades through the change handlers into the tip amount and
             ' the total with tip. The indeterminate state leaves the percentage unchanged.
@@ -462,7 +462,7 @@ Partial Public Class frmFacturacion
         End If
     End Sub
 
-    Private Sub btnAgregar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAgregar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAgregar.Click
         ' All three boxes must hold numbers; CDbl on empty or non-numeric text throws.
         txtComentario.Text = "Total:" & CDbl(txtImporte.Text).ToString("C") & vbCrLf & "Propina:" & CDbl(txtImportePropina.Text).ToString("C") & vbCrLf & "T. Total:" & CDbl(txtTotalPropina.Text).ToString("C")
 
@@ -502,7 +502,7 @@ Partial Public Class frmFacturacion
     'CARGAR DIRECTORIO DE PERSONAS
 
 
-    Private Sub btnNuevoCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNuevoCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNuevoCliente.Click
 
         frmCuentas.MdiParent = frmMdi
         frmCuentas.Show()

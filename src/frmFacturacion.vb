@@ -115,7 +115,7 @@ Partial Public Class frmFacturacion
     ''' <summary>
     ''' Turns the toolbar buttons back off and clears bolCalcular once the form is gone.
     ''' </summary>
-    Private Sub frmFacturacion_Disposed(sender As Object, e As EventArgs)
+    Private Sub frmFacturacion_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         frmMdi.btnVizualizar.Enabled = False
         frmMdi.btnAgregarItem.Enabled = False
         frmMdi.btnGenerar.Enabled = False
@@ -439,6 +439,170 @@ Partial Public Class frmFacturacion
         End If
 
     End Sub
+    ''' <summary>
+    ''' Opens the wizard ready to use: issuers, terminal rules, the concept grid's columns, the
+    ''' products and the usual payment defaults.
+    ''' </summary>
+    Private Sub frmFacturacion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        cargar_emisores()
+        ' Same terminal rules as frmNomina_Load: CENTRAL fixes the issuer and the matrix, SUCURSAL
+        ' the branch, GENERAL lets the user choose.
+        If strTerminal = "CENTRAL" Then
+            cboNombre.Enabled = False
+            cboNombre.Text = strEmisorUsuario
+            cboExpedicionSucursal.Enabled = False
+            chkMatriz.Enabled = False
+            chkMatriz.Checked = True
+            chkSucursal.Enabled = False
+            chkSucursal.Checked = False
+        ElseIf strTerminal = "SUCURSAL" Then
+            cboNombre.Enabled = False
+            cboNombre.Text = strEmisorUsuario
+            chkMatriz.Enabled = False
+            chkMatriz.Checked = False
+            chkSucursal.Enabled = False
+            chkSucursal.Checked = True
+        ElseIf strTerminal = "GENERAL" Then
+            chkMatriz.Enabled = True
+            chkMatriz.Checked = True
+            chkSucursal.Enabled = True
+            chkSucursal.Checked = False
+            cboExpedicionSucursal.Enabled = False
+        End If
+        ' The grid is read by position: 0 quantity, 1 unit, 2 description, 3 unit price, 4 amount.
+        dgvConceptos.Columns.Add("Cantidad", "Cantidad")
+        dgvConceptos.Columns.Add("Unidad", "Unidad")
+        dgvConceptos.Columns.Add("Descripcion", "Descripción")
+        dgvConceptos.Columns.Add("PUnitario", "P. Unitario")
+        dgvConceptos.Columns.Add("Importe", "Importe")
+        cargar_productos()
+        ' Index 100 is "MXN Peso mexicano".
+        cboMoneda.SelectedIndex = 100
+        cboFormaPago.SelectedIndex = 0
+        cboMetodoPago.SelectedIndex = 0
+        cboTipoCambio.SelectedIndex = 0
+        txtDescuento.Text = "0"
+        chkComplemento.Enabled = True
+        frmMdi.btnAbrirBorrador.Enabled = True
+    End Sub
+
+    Private Sub cargar_emisores()
+        Dim cnn As New MySqlConnection
+        Dim da As New MySqlDataAdapter
+        Dim ds As New DataSet
+        Try
+            cnn.ConnectionString = strconexion
+            cnn.Open()
+            da.SelectCommand = New MySqlCommand("SELECT DISTINCT EMPRESA FROM EMISORES ORDER BY EMPRESA asc", cnn)
+            da.Fill(ds)
+            cboNombre.DataSource = ds.Tables(0)
+            cboNombre.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+        Catch ex As Exception
+            MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
+        Finally
+            If cnn.State = ConnectionState.Open Then cnn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Customers of the chosen issuer (CUENTAS.EMISOR holds the issuer's EMPRESA).
+    ''' </summary>
+    Private Sub cargar_receptores()
+        Dim cnn As New MySqlConnection
+        Dim da As New MySqlDataAdapter
+        Dim ds As New DataSet
+        Try
+            cnn.ConnectionString = strconexion
+            cnn.Open()
+            da.SelectCommand = New MySqlCommand("SELECT DISTINCT NOMBRE FROM CUENTAS WHERE EMISOR = @emisor ORDER BY NOMBRE asc", cnn)
+            da.SelectCommand.Parameters.AddWithValue("@emisor", cboNombre.Text)
+            da.Fill(ds)
+            cboNombreReceptor.DataSource = ds.Tables(0)
+            cboNombreReceptor.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+        Catch ex As Exception
+            MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
+        Finally
+            If cnn.State = ConnectionState.Open Then cnn.Close()
+        End Try
+    End Sub
+
+    Private Sub cboNombre_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboNombre.SelectedIndexChanged
+        ' While a draft loads, cboNombre_TextChanged loads the issuer and the draft's customer stays.
+        If cboNombre.SelectedIndex = -1 Or bolcargar Then Exit Sub
+        bolCargarClientes = True
+        cargarEmisor()
+    End Sub
+
+    Private Sub cboNombreReceptor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboNombreReceptor.SelectedIndexChanged
+        If cboNombreReceptor.SelectedIndex = -1 Then Exit Sub
+        cargarReceptor()
+        cargarPersonas()
+    End Sub
+
+    ''' <summary>
+    ''' Names the document after its serie and folio, FACTURA_ for an invoice and NC_ for a credit
+    ''' note, and sets the globals that the PDF, history and e-mail steps read.
+    ''' </summary>
+    Private Sub nombrarComprobante()
+        If vTipoComprobanteGenerado = "egreso" Then
+            Archivo_XML = "NC_" & vSerieEmisor & vFolio & ".xml"
+        Else
+            Archivo_XML = "FACTURA_" & vSerieEmisor & vFolio & ".xml"
+        End If
+        factura = Archivo_XML.Replace(".xml", "")
+        rfc = vRfcEmisor
+        cliente = vEmpresaReceptor
+        estado = "ACTIVA"
+        Directorio_Guardado = str.Trim & "\TALVEBEX\facturacion\"
+        bolBorrador = False
+    End Sub
+
+    Public Sub generarVistaPrevia()
+        nombrarComprobante()
+        GenereArchivos()
+        MsgBox("PDF generado correctamente", MsgBoxStyle.Information, "Aviso")
+    End Sub
+
+    Public Sub generarFacturaTimbrada()
+        nombrarComprobante()
+        archivo_error = Directorio_Guardado & vRfcEmisor.Trim & "\" & factura & "\" & Archivo_XML
+        RutaFact()
+        IO.Directory.CreateDirectory(Rutafactura)
+        generarArchivo_procesos()
+        strProceso = "Fecha: " & Now
+        agregar_proceso()
+        strProceso = "Ruta del XML: " & archivo_error
+        agregar_proceso()
+        strProceso = "Emisor: " & vRfcEmisor
+        agregar_proceso()
+        strProceso = "Receptor: " & vRfcReceptor
+        agregar_proceso()
+        GenereArchivosTimbrados()
+        If bolError = False Then
+            MsgBox("CFDI generado correctamente", MsgBoxStyle.Information, "Aviso")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves the wizard as a draft under TALVEBEX\Borradores in the layout extraerXml_Borrador reads
+    ''' back: the form settings on cfdi:Comprobante and one cfdi:Concepto per grid row.
+    ''' </summary>
+    Public Sub generarBorrador()
+        Rutafactura = str.Trim & "\TALVEBEX\Borradores"
+        Archivo_XML = "Borrador_" & cboNombreReceptor.Text & "_" & Format(Now, "ddMMyyyy_HHmmss") & ".xml"
+        IO.Directory.CreateDirectory(Rutafactura)
+        bolBorrador = True
+        CreaComprobante()
+        m_xmlDOM.Save(Rutafactura & "\" & Archivo_XML)
+        vSubTotal = 0
+        For Each fila As DataGridViewRow In dgvConceptos.Rows
+            AgraegaDatosConceptos(fila.Cells(0).Value, fila.Cells(2).Value, fila.Index + 1, fila.Cells(1).Value, CDec(fila.Cells(3).Value))
+        Next
+        m_xmlDOM.Save(Rutafactura & "\" & Archivo_XML)
+        bolBorrador = False
+        MsgBox("Borrador guardado: " & Archivo_XML, MsgBoxStyle.Information, "Aviso")
+    End Sub
+
     ''' <summary>
     ''' Fills the customer fields from CUENTAS by exact name, using the first matching row. When
     ''' nothing matches, the fields keep their previous values.

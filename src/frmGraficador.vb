@@ -420,7 +420,7 @@ Public Class frmGraficador
 
             'Add image
             Dim logo As iTextSharp.text.Image
-            logo = iTextSharp.text.Image.GetInstance(My.Resources.talvebexNombre, System.Drawing.Imaging.ImageFormat.Png)
+            logo = imagenPdf(My.Resources.talvebexNombre, System.Drawing.Imaging.ImageFormat.Png)
             ' The absolute position places the logo in the top margin regardless of the flow of
             ' the document.
             logo.SetAbsolutePosition(50, 710)

@@ -229,7 +229,7 @@ Public Class frmHistorial
             cb.BeginText()
 
             'Font
-            Dim bf As BaseFont = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+            Dim bf As BaseFont = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
             cb.SetFontAndSize(bf, 36)
 
             cb.SetColorFill(BaseColor.RED)
@@ -334,8 +334,8 @@ Public Class frmHistorial
         Dim numero_a_letra As String = ""
         Dim numero_a_letra_redondeado As String = ""
         Dim folio_fiscal1, sello1, num_serieSAT_CFDI_1 As String
-        Dim Registros_XML As XML.XmlDocument
-        Registros_XML = New XML.XmlDocument()
+        Dim Registros_XML As System.Xml.XmlDocument
+        Registros_XML = New System.Xml.XmlDocument()
         Registros_XML.XmlResolver = Nothing
 
         Dim doc As PdfReader
@@ -540,7 +540,7 @@ Public Class frmHistorial
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "RFC RECEPTOR: " & Registros_XML("cfdi:Comprobante")("cfdi:Receptor").Attributes("rfc").Value, 300, 597, 0)
 
                 'Font Cliente
-                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.ITALIC).BaseFont
+                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.ITALIC).BaseFont
                 cb.SetFontAndSize(bf, 6)
 
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Cliente: " & vPersonas, 300, 585, 0)
@@ -563,7 +563,7 @@ Public Class frmHistorial
                 End Select
 
                 '------------ rectangulo fecha emision
-                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                 cb.SetFontAndSize(bf, 10)
                 cb.SetColorFill(BaseColor.WHITE)
 
@@ -802,7 +802,7 @@ Public Class frmHistorial
                     cb.LineTo(470, posY)
                     cb.ClosePathStroke()
 
-                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 10)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vSubTotal.ToString("C"), 480, posY - 12, 0)
@@ -879,7 +879,7 @@ Public Class frmHistorial
                     cb.LineTo(470, posY - 10)
                     cb.ClosePathStroke()
 
-                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 10)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vSubTotal.ToString("C"), 480, posY - 22, 0)
@@ -1109,8 +1109,8 @@ Public Class frmHistorial
         Dim numero_a_letra As String = ""
         Dim numero_a_letra_redondeado As String = ""
         Dim folio_fiscal1, sello1, num_serieSAT_CFDI_1 As String
-        Dim Registros_XML As XML.XmlDocument
-        Registros_XML = New XML.XmlDocument()
+        Dim Registros_XML As System.Xml.XmlDocument
+        Registros_XML = New System.Xml.XmlDocument()
         Registros_XML.XmlResolver = Nothing
 
         Dim doc As PdfReader
@@ -1312,7 +1312,7 @@ Public Class frmHistorial
 
 
                 'Ventana Gris
-                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.ITALIC).BaseFont
+                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.ITALIC).BaseFont
 
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Folio Fiscal: " & Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("UUID").Value, 300, 777, 0)
 
@@ -1323,7 +1323,7 @@ Public Class frmHistorial
                 End Select
 
                 '------------ rectangulo fecha emision
-                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
 
                 cb.SetFontAndSize(bf, 10)
                 cb.SetColorFill(BaseColor.WHITE)
@@ -1485,7 +1485,7 @@ Public Class frmHistorial
                 cb.LineTo(40, posY + 15)
                 cb.ClosePathStroke()
 
-                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+                bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                 cb.SetColorFill(BaseColor.BLACK)
                 cb.SetFontAndSize(bf, 10)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "TIPO", 45, posY, 0)
@@ -1649,7 +1649,7 @@ Public Class frmHistorial
                     cb.LineTo(470, posY)
                     cb.ClosePathStroke()
 
-                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 10)
 
@@ -1719,7 +1719,7 @@ Public Class frmHistorial
                     cb.LineTo(470, posY - 10)
                     cb.ClosePathStroke()
 
-                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+                    bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 10)
 
@@ -2156,7 +2156,7 @@ Public Class frmHistorial
     End Sub
     Public Sub reparar_xml()
         Try
-            Dim xmldoc As New XML.XmlDocument
+            Dim xmldoc As New System.Xml.XmlDocument
             xmldoc.XmlResolver = Nothing
             Dim pathFile As String
 
@@ -2262,12 +2262,12 @@ ByVal document As Document)
             cb.BeginText()
 
 
-            Dim bf As BaseFont = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
+            Dim bf As BaseFont = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
             cb.SetFontAndSize(bf, 7)
 
             cb.SetColorFill(BaseColor.BLACK)
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Este documento es una representación impresa de un CFDI", 50, 19, 0)
-            bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.NORMAL).BaseFont
+            bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.NORMAL).BaseFont
             cb.SetFontAndSize(bf, 6)
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "EL REGISTRO DE ESTE DOCUMENTO PUEDE SE VERIFICADO EN LA PAGINA DE INTENET DEL SAT http://sat.gob.mx", 50, 10, 0)
 

@@ -1335,7 +1335,7 @@ Public Class frmInventario
             cb.EndText()
 
             'imagen representativa del sistema
-            Dim logoTalvebex As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.talvebexNombre, System.Drawing.Imaging.ImageFormat.Png)
+            Dim logoTalvebex As iTextSharp.text.Image = imagenPdf(My.Resources.talvebexNombre, System.Drawing.Imaging.ImageFormat.Png)
             ' The logo spans 50 to 250 across and 720 to 777 up, beside the title that starts at
             ' 250.
             logoTalvebex.SetAbsolutePosition(50, 720)

@@ -528,7 +528,7 @@ vsalir:
                     ' The barcode text is today's date as eight ddMMyyyy digits followed by the
                     ' folio padded to four, e.g. folio 7 ends in 0007.
                     Dim generado As Bitmap = Code39(Format(Today, "ddMMyyyy") & txtNoFolio.Text.PadLeft(4, "0"), True, 30)
-                    Dim imagen As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(generado, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim imagen As iTextSharp.text.Image = imagenPdf(generado, System.Drawing.Imaging.ImageFormat.Png)
                     imagen.SetAbsolutePosition(230, Linea_Reng - 10)
                     document.Add(imagen)
 
@@ -541,7 +541,7 @@ vsalir:
                     cb.SetFontAndSize(boldFont, 8)
 
                     Dim generado As Bitmap = Code39(Format(Today, "ddMMyyyy") & txtNoFolio.Text.PadLeft(4, "0"), True, 30)
-                    Dim imagen As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(generado, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim imagen As iTextSharp.text.Image = imagenPdf(generado, System.Drawing.Imaging.ImageFormat.Png)
                     imagen.SetAbsolutePosition(230, Linea_Reng - 10)
                     document.Add(imagen)
 
@@ -617,7 +617,7 @@ vsalir:
         barcode.Code = _code
 
         Try
-            Dim bitmap As Bitmap = New Bitmap(barcode.CreateDrawingImage(Drawing.Color.Black, Drawing.Color.White))
+            Dim bitmap As Bitmap = New Bitmap(barcode.CreateDrawingImage(Drawing.Color.Black, Drawing.Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).AsStream())
             If Not PrintTextInCode Then
                 Return bitmap
             End If
@@ -666,7 +666,7 @@ vsalir:
         barcode.Code = _code
 
         Try
-            Dim bitmap As Bitmap = New Bitmap(barcode.CreateDrawingImage(Drawing.Color.Black, Drawing.Color.White))
+            Dim bitmap As Bitmap = New Bitmap(barcode.CreateDrawingImage(Drawing.Color.Black, Drawing.Color.White).Encode(SkiaSharp.SKEncodedImageFormat.Png, 100).AsStream())
             If Not PrintTextInCode Then
                 Return bitmap
             End If
@@ -879,7 +879,7 @@ vsalir:
             cb.EndText()
 
             Dim talvebexLogo As iTextSharp.text.Image
-            talvebexLogo = iTextSharp.text.Image.GetInstance(My.Resources.talvebexSiglas, System.Drawing.Imaging.ImageFormat.Png)
+            talvebexLogo = imagenPdf(My.Resources.talvebexSiglas, System.Drawing.Imaging.ImageFormat.Png)
             talvebexLogo.SetAbsolutePosition(50, 680)
             ' The logo is scaled to fit 200 by 100 points, with its lower-left corner at (50,
             ' 680).

@@ -2638,4 +2638,14 @@ Module modFacturacion
         vTipoComplemento = frmFacturacion.cboTipoComplemento.SelectedIndex
 
     End Sub
+    ''' <summary>
+    ''' iTextSharp.LGPLv2.Core takes a picture as encoded bytes: the image is saved in the given
+    ''' format and handed over as such.
+    ''' </summary>
+    Public Function imagenPdf(ByVal imagen As System.Drawing.Image, ByVal formato As System.Drawing.Imaging.ImageFormat) As iTextSharp.text.Image
+        Using ms As New MemoryStream
+            imagen.Save(ms, formato)
+            Return iTextSharp.text.Image.GetInstance(ms.ToArray())
+        End Using
+    End Function
 End Module

@@ -8,6 +8,8 @@ Imports iTextSharp.text
 Imports iTextSharp.text.pdf
 Imports System.Net.Mail
 Module modNomina
+    ' Loop index of the seal-printing loops below; declared so that X does not bind to the namespace MySql.Data.MySqlClient.X.
+    Private X As Integer
     Public reciboNomina As String
     Public subTotalExtento As Decimal
     Public SubtotalGravado As Decimal
