@@ -96,6 +96,14 @@ Public Class loginFacturacion
 
     End Sub
 
+    ''' <summary>
+    ''' The ClickOnce version, in a method of its own: Mono's System.Deployment has no
+    ''' ApplicationDeployment, so only a network-deployed program may compile this call.
+    ''' </summary>
+    Private Function versionPublicada() As System.Version
+        Return System.Deployment.Application.ApplicationDeployment.CurrentDeployment.CurrentVersion
+    End Function
+
     Private Sub ptrInicioSesion_Click(sender As Object, e As EventArgs) Handles ptrInicioSesion.Click
         Me.Opacity = 0.9
         lbVersion.Visible = True
@@ -112,9 +120,9 @@ Public Class loginFacturacion
         lbInicioSesion.Visible = False
         lbEasyFact.Location = New Point(595, 70)
         lbEasyFact.ForeColor = Color.White
-        If System.Deployment.Application.ApplicationDeployment.IsNetworkDeployed Then
+        If My.Application.IsNetworkDeployed Then
             Dim textoVersion As String
-            Dim version As System.Version = System.Deployment.Application.ApplicationDeployment.CurrentDeployment.CurrentVersion
+            Dim version As System.Version = versionPublicada()
             textoVersion = "Versión: " & version.Major & "." &
                                          version.Minor & "." &
                                          version.Build & "." &

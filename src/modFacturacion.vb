@@ -629,10 +629,10 @@ Module modFacturacion
                     MessageBox.Show("Ocurrió un error al guardar el comprobante")
                 End If
 
-                ' The image saved here under the name codigo is what GeneraPDFTimbrado loads as
-                ' codigo.jpg from the same folder. Both names have to stay in step, or the stamped
-                ' PDF throws when it loads the image.
-                If resultadoTimbre.GuardaCodigoBidimensional(Rutafactura & "\", "codigo") Then
+                ' The image saved here as codigo.jpg is what GeneraPDFTimbrado loads from the same
+                ' folder. Both names have to stay in step, or the stamped PDF throws when it loads
+                ' the image.
+                If resultadoTimbre.GuardaCodigoBidimensional(Rutafactura & "\", "codigo.jpg") Then
 
                 Else
                     MessageBox.Show("Ocurrió un error al guardar el código bidimensional")
