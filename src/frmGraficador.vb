@@ -395,7 +395,7 @@ Public Class frmGraficador
             documentoPDF = Nothing
         End Try
 
-        Process.Start(archivoPDF)
+        abrirDocumento(archivoPDF)
     End Sub
 
     ''' <summary>

@@ -251,9 +251,9 @@ Public Class frmHistorial
 
         'Abrira archivo PDF
         If factura.Contains("Nomina") Then
-            Process.Start(str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf")
+            abrirDocumento(str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf")
         Else
-            Process.Start(str.Trim & "\TALVEBEX\facturacion\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf")
+            abrirDocumento(str.Trim & "\TALVEBEX\facturacion\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf")
         End If
     End Sub
     Private Sub dgvHistorial_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvHistorial.CellContentDoubleClick
@@ -276,7 +276,7 @@ Public Class frmHistorial
             End If
 
             If System.IO.File.Exists(PathFile) = True Then
-                Process.Start(PathFile)
+                abrirDocumento(PathFile)
             Else
 
                 MsgBox("El archivo PDF no existe", MsgBoxStyle.Critical, "Error")
@@ -1081,7 +1081,7 @@ Public Class frmHistorial
                 document.Close()
 
                 'Abrirlo
-                Process.Start(pathXml.Replace(".xml", ".pdf"))
+                abrirDocumento(pathXml.Replace(".xml", ".pdf"))
             Catch ex As Exception
                 Throw New Exception("Error al generar archivo PDF (" + ex.Message + ")")
             Finally
@@ -1916,7 +1916,7 @@ Public Class frmHistorial
                 strProceso = "PDF Generado Correctamente"
                 agregar_proceso()
                 'Abrirlo
-                Process.Start(pathXml.Replace(".xml", ".pdf"))
+                abrirDocumento(pathXml.Replace(".xml", ".pdf"))
             Catch ex As Exception
                 Throw New Exception("Error al generar archivo PDF (" + ex.Message + ")")
             Finally

@@ -843,7 +843,7 @@ Public Class frmInventario
             End Try
             'abre el pdf
 
-            Diagnostics.Process.Start(linea)
+            abrirDocumento(linea)
         Else
             MsgBox("No se encontraron Registros", vbInformation, "Aviso")
         End If
@@ -1208,7 +1208,7 @@ Public Class frmInventario
             End Try
             'abre el pdf
 
-            Diagnostics.Process.Start(linea)
+            abrirDocumento(linea)
         Else
             MsgBox("No se encontraron Registros", vbInformation, "Aviso")
         End If

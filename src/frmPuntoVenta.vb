@@ -560,7 +560,7 @@ vsalir:
                 document = Nothing
             End Try
             ' Opens the finished file with the viewer associated with .pdf.
-            Process.Start(strPath)
+            abrirDocumento(strPath)
         End If
 
 

@@ -292,7 +292,7 @@ Public Class frmRequisicion
                 doc = Nothing
             End Try
             ''''''''''''''''''''''''' Manda ejecutar el documento pdf '''''''''''''''''''''''''''''''''''''
-            System.Diagnostics.Process.Start(ruta)
+            abrirDocumento(ruta)
             ' The number is advanced only after the PDF was written and opened. Closing the form
             ' means the next order reloads the new number.
             actualizar_numeroRequisicion()

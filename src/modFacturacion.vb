@@ -1735,7 +1735,7 @@ Module modFacturacion
         End Try
         ' Reached only when no exception escaped above. It opens the PDF with the program Windows
         ' associates with .pdf.
-        System.Diagnostics.Process.Start(vArchivoXml.Replace(".xml", ".pdf"))
+        abrirDocumento(vArchivoXml.Replace(".xml", ".pdf"))
     End Sub
 
     ''' <summary>
@@ -2265,7 +2265,7 @@ Module modFacturacion
             writer = Nothing
             documento = Nothing
         End Try
-        System.Diagnostics.Process.Start(vArchivoXml.Replace(".xml", "VistaPrevia.pdf"))
+        abrirDocumento(vArchivoXml.Replace(".xml", "VistaPrevia.pdf"))
     End Sub
     ''' <summary>
     ''' Page event that writes the printed-representation notice and the SAT verification line at y
@@ -2648,4 +2648,15 @@ Module modFacturacion
             Return iTextSharp.text.Image.GetInstance(ms.ToArray())
         End Using
     End Function
+    ''' <summary>
+    ''' Opens a document with the desktop's program for its type. Mono on Linux refuses to shell-open
+    ''' a file that is not executable (Access denied), so there the desktop's opener is asked directly.
+    ''' </summary>
+    Public Sub abrirDocumento(ByVal ruta As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start(New ProcessStartInfo("xdg-open", """" & ruta.Replace("\", "/") & """") With {.UseShellExecute = False})
+        Else
+            Process.Start(ruta)
+        End If
+    End Sub
 End Module

@@ -922,7 +922,7 @@ Module modNomina
 
         ' Opens the PDF with the system's default viewer. This line is reached only when no
         ' exception was thrown.
-        System.Diagnostics.Process.Start(vArchivoXml.Replace(".xml", ".pdf"))
+        abrirDocumento(vArchivoXml.Replace(".xml", ".pdf"))
     End Sub
 
 
@@ -1509,7 +1509,7 @@ Module modNomina
         End Try
 
         ' Opens the preview in the default viewer, only when no exception was thrown.
-        System.Diagnostics.Process.Start(vArchivoXml.Replace(".xml", "VistaPrevia.pdf"))
+        abrirDocumento(vArchivoXml.Replace(".xml", "VistaPrevia.pdf"))
     End Sub
 
 
