@@ -495,8 +495,8 @@ Partial Public Class frmFacturacion
             cnn.Open()
             da.SelectCommand = New MySqlCommand("SELECT DISTINCT EMPRESA FROM EMISORES ORDER BY EMPRESA asc", cnn)
             da.Fill(ds)
-            cboNombre.DataSource = ds.Tables(0)
             cboNombre.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+            cboNombre.DataSource = ds.Tables(0)
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
@@ -517,8 +517,8 @@ Partial Public Class frmFacturacion
             da.SelectCommand = New MySqlCommand("SELECT DISTINCT NOMBRE FROM CUENTAS WHERE EMISOR = @emisor ORDER BY NOMBRE asc", cnn)
             da.SelectCommand.Parameters.AddWithValue("@emisor", cboNombre.Text)
             da.Fill(ds)
-            cboNombreReceptor.DataSource = ds.Tables(0)
             cboNombreReceptor.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+            cboNombreReceptor.DataSource = ds.Tables(0)
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
