@@ -27,12 +27,15 @@ Public Class frmHistorial
             'Cargando Tabla de Movimientos
             sSQL = "SELECT  ID,CLIENTE,RFC,FACTURA,ESTADO,UUDI,FECHA FROM FACTURACION WHERE FECHA Like @fecha ORDER BY ID DESC"
             da.SelectCommand = New MySqlCommand(sSQL, cn)
-            da.SelectCommand.Parameters.AddWithValue("@fecha", "%" & (cboMes.SelectedIndex + 1) & "/" & cboAño.Text.Trim & "%")
+            da.SelectCommand.Parameters.AddWithValue("@fecha", "%" & (cboMes.SelectedIndex + 1).ToString("00") & "/" & cboAño.Text.Trim & "%")
             da.Fill(ds)
             Dim tFacturas As DataTable
             tFacturas = ds.Tables(0)
             tFacturas.DefaultView.Sort = "FACTURA"
+            ' Mono's grid cannot make its columns while it sizes them to every cell.
+            dgvHistorial.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             dgvHistorial.DataSource = tFacturas
+            dgvHistorial.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
 
         Catch ex As Exception
 
@@ -154,7 +157,7 @@ Public Class frmHistorial
 
         If resultadoConsulta.Exitoso Then
             If factura.Contains("Nomina") Then
-                If resultadoConsulta.GuardaXml(str.Trim & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\", factura & ".xml") Then
+                If resultadoConsulta.GuardaXml(str.Trim & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\", factura & ".xml") Then
                     MessageBox.Show("El xml fue guardado correctamente")
                     reparar_xml()
                 Else
@@ -175,7 +178,7 @@ Public Class frmHistorial
         'Obteniendo codigo bidimensional
         If resultadoConsulta.Exitoso Then
             If factura.Contains("Nomina") Then
-                If resultadoConsulta.GuardaCodigoBidimensional(str.Trim & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\", "codigo.jpg") Then
+                If resultadoConsulta.GuardaCodigoBidimensional(str.Trim & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\", "codigo.jpg") Then
                     MessageBox.Show("El CODIGO fue guardado correctamente")
 
 
@@ -205,12 +208,12 @@ Public Class frmHistorial
         Dim PathFileSaveCanc As String
         Try
             If factura.Contains("Nomina") Then
-                PathFilePDF = str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & ".pdf"
+                PathFilePDF = str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & ".pdf"
                 'Si no existe le pdf , Generarlo
                 If Not File.Exists(PathFilePDF) Then
-                    GeneraPDFTimbrado()
+                    GeneraPDFTimbradoNomina()
                 End If
-                PathFileSaveCanc = str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf"
+                PathFileSaveCanc = str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf"
             Else
                 PathFilePDF = str.Trim & "\TALVEBEX\facturacion\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & ".pdf"
                 'Si no existe le pdf , Generarlo
@@ -251,7 +254,7 @@ Public Class frmHistorial
 
         'Abrira archivo PDF
         If factura.Contains("Nomina") Then
-            abrirDocumento(str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf")
+            abrirDocumento(str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf")
         Else
             abrirDocumento(str.Trim & "\TALVEBEX\facturacion\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "CANCELACION" & ".pdf")
         End If
@@ -263,13 +266,13 @@ Public Class frmHistorial
 
             If dgvHistorial.CurrentRow.Cells(4).Value.ToString = "CANCELADO" Then
                 If PathPDF_FAC.Contains("Nomina") Then
-                    PathFile = str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & PathPDF_FAC & "\" & PathPDF_FAC & "CANCELACION" & ".pdf"
+                    PathFile = str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & PathPDF_FAC & "\" & PathPDF_FAC & "CANCELACION" & ".pdf"
                 Else
                     PathFile = str.Trim & "\TALVEBEX\facturacion\" & txtRfc.Text.Trim & "\" & PathPDF_FAC & "\" & PathPDF_FAC & "CANCELACION" & ".pdf"
                 End If
             Else
                 If PathPDF_FAC.Contains("Nomina") Then
-                    PathFile = str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & PathPDF_FAC & "\" & PathPDF_FAC & ".pdf"
+                    PathFile = str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & PathPDF_FAC & "\" & PathPDF_FAC & ".pdf"
                 Else
                     PathFile = str.Trim & "\TALVEBEX\facturacion\" & txtRfc.Text.Trim & "\" & PathPDF_FAC & "\" & PathPDF_FAC & ".pdf"
                 End If
@@ -397,12 +400,11 @@ Public Class frmHistorial
 
             Try
                 Registros_XML.Load(pathXml)
-                total_a_letra = PrecioLetra(CDec(Registros_XML("cfdi:Comprobante").Attributes("total").Value))
-                cadena_original_XML = "││1.0│" & _
+                cadena_original_XML = "||1.0|" & _
                 Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("UUID").Value _
-                & "│" & Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("FechaTimbrado").Value _
-                & "│" & Registros_XML("cfdi:Comprobante").Attributes("sello").Value & "│" & _
-                Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value & "││"
+                & "|" & Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("FechaTimbrado").Value _
+                & "|" & Registros_XML("cfdi:Comprobante").Attributes("sello").Value & "|" & _
+                Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value & "||"
 
                 cargardatos()
 
@@ -416,12 +418,14 @@ Public Class frmHistorial
                 Catch ex As Exception
                     vMoneda = ""
                 End Try
+                total_a_letra = PrecioLetra(CDec(Registros_XML("cfdi:Comprobante").Attributes("total").Value))
 
                 cargarReceptor()
 
                 pathPDF = File.Create(pathXml.Replace(".xml", ".pdf"))
                 pathPDF.Close()
-                writer = PdfWriter.GetInstance(document, New FileStream(pathXml.Replace(".xml", ".pdf"), FileMode.Create, FileAccess.Write, FileShare.None))
+                Dim flujo As New FileStream(pathXml.Replace(".xml", ".pdf"), FileMode.Create, FileAccess.Write, FileShare.None)
+                writer = PdfWriter.GetInstance(document, flujo)
 
                 Dim PageEventHandler As itsEvents = New itsEvents
                 writer.PageEvent = PageEventHandler
@@ -520,12 +524,12 @@ Public Class frmHistorial
 
                 cb.SetColorFill(BaseColor.BLACK)
 
-                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML.LastChild.ChildNodes(1).Attributes.GetNamedItem("nombre").Value, 300, 740, 0)
+                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Emisor").Attributes("nombre").Value, 300, 740, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vCalleEmisor & " " & vNoExtEmisor & " " & vNoIntEmisor, 300, 728, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vColoniaEmisor, 300, 716, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vEstadoEmisor & " " & vMunicipioEmisor & " " & vCpEmisor, 300, 704, 0)
                 cb.SetFontAndSize(bf, 8)
-                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "RFC EMISOR: " & Registros_XML.LastChild.ChildNodes(1).Attributes.GetNamedItem("rfc").Value, 300, 692, 0)
+                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "RFC EMISOR: " & Registros_XML("cfdi:Comprobante")("cfdi:Emisor").Attributes("rfc").Value, 300, 692, 0)
 
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Emisor")("cfdi:DomicilioFiscal").Attributes("estado").Value & " " & Replace(Registros_XML("cfdi:Comprobante").Attributes("fecha").Value, "T", " "), 395, 667, 0)
 
@@ -553,10 +557,10 @@ Public Class frmHistorial
 
                 Select Case Registros_XML("cfdi:Comprobante").Attributes("tipoDeComprobante").Value
                     Case "egreso"
-                        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "NC_" & Mid(Registros_XML.LastChild.ChildNodes(1).Attributes.GetNamedItem("rfc").Value, 1, 4) & " " & Registros_XML("cfdi:Comprobante").Attributes("folio").Value, 300, 765, 0)
+                        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "NC_" & Mid(Registros_XML("cfdi:Comprobante")("cfdi:Emisor").Attributes("rfc").Value, 1, 4) & " " & Registros_XML("cfdi:Comprobante").Attributes("folio").Value, 300, 765, 0)
 
                     Case "ingreso"
-                        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Factura Electronica (CFDI) FACTURA_" & Mid(Registros_XML.LastChild.ChildNodes(1).Attributes.GetNamedItem("rfc").Value, 1, 4) & " " & Registros_XML("cfdi:Comprobante").Attributes("folio").Value, 300, 765, 0)
+                        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Factura Electronica (CFDI) FACTURA_" & Mid(Registros_XML("cfdi:Comprobante")("cfdi:Emisor").Attributes("rfc").Value, 1, 4) & " " & Registros_XML("cfdi:Comprobante").Attributes("folio").Value, 300, 765, 0)
 
                     Case "traslado"
 
@@ -807,12 +811,12 @@ Public Class frmHistorial
                     cb.SetFontAndSize(bf, 10)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vSubTotal.ToString("C"), 480, posY - 12, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vDescuento, 480, posY - 22, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Decimal.Subtract(vSubTotal, vDescuento).ToString("C"), 480, posY - 32, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - (vSubTotal * (vDescuento / 100))).ToString("C"), 480, posY - 32, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vIVA.ToString("C"), 480, posY - 42, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vIEPS.ToString("C"), 480, posY - 52, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vIVARetenido.ToString("C"), 480, posY - 62, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vISRRetenido.ToString("C"), 480, posY - 72, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - vDescuento + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, posY - 82, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - (vSubTotal * (vDescuento / 100)) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, posY - 82, 0)
                     cb.SetFontAndSize(bf, 10)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Subtotal:", 460, posY - 12, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Descuento:", 460, posY - 22, 0)
@@ -889,7 +893,7 @@ Public Class frmHistorial
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vIEPS.ToString("C"), 480, posY - 62, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vIVARetenido.ToString("C"), 480, posY - 72, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vISRRetenido.ToString("C"), 480, posY - 82, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - vDescuento + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, posY - 92, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - (vSubTotal * (vDescuento / 100)) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, posY - 92, 0)
                     cb.SetFontAndSize(bf, 10)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Subtotal:", 460, posY - 22, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Descuento:", 460, posY - 32, 0)
@@ -1079,6 +1083,7 @@ Public Class frmHistorial
                 writer.Flush()
 
                 document.Close()
+                flujo.Close()
 
                 'Abrirlo
                 abrirDocumento(pathXml.Replace(".xml", ".pdf"))
@@ -1125,10 +1130,10 @@ Public Class frmHistorial
         Dim numReg1 As Integer
 
         serie = dgvHistorial.CurrentRow.Cells(3).Value.ToString.Trim
-        pathXml = str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & serie & "\" & serie & ".xml"
-        pathfile = str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & serie
+        pathXml = str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & serie & "\" & serie & ".xml"
+        pathfile = str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & serie
 
-        archivo_error = str.Trim & "\TALVEBEX\nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & ".txt"
+        archivo_error = str.Trim & "\TALVEBEX\Nomina\" & txtRfc.Text.Trim & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & "\" & dgvHistorial.CurrentRow.Cells(3).Value.ToString & ".txt"
         If System.IO.File.Exists(pathXml) = True Then
             Dim pathPDF As FileStream
 
@@ -1172,12 +1177,11 @@ Public Class frmHistorial
 
             Try
                 Registros_XML.Load(pathXml)
-                total_a_letra = PrecioLetra(CDec(Registros_XML("cfdi:Comprobante").Attributes("total").Value))
-                cadena_original_XML = "││1.0│" &
+                cadena_original_XML = "||1.0|" &
                 Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("UUID").Value _
-                & "│" & Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("FechaTimbrado").Value _
-                & "│" & Registros_XML("cfdi:Comprobante").Attributes("sello").Value & "│" &
-                Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value & "││"
+                & "|" & Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("FechaTimbrado").Value _
+                & "|" & Registros_XML("cfdi:Comprobante").Attributes("sello").Value & "|" &
+                Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value & "||"
                 cargardatos()
 
                 cargarEmisor()
@@ -1190,11 +1194,16 @@ Public Class frmHistorial
                 Catch ex As Exception
                     vMoneda = ""
                 End Try
+                total_a_letra = PrecioLetra(CDec(Registros_XML("cfdi:Comprobante").Attributes("total").Value))
                 cargarEmpleado()
+                Dim nomina As XmlElement = Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("nomina12:Nomina")
+                Dim otrasDeducciones As Decimal = Val(nomina("nomina12:Deducciones")?.GetAttribute("TotalOtrasDeducciones"))
+                Dim impuestosRetenidos As Decimal = Val(nomina("nomina12:Deducciones")?.GetAttribute("TotalImpuestosRetenidos"))
 
                 pathPDF = File.Create(pathXml.Replace(".xml", ".pdf"))
                 pathPDF.Close()
-                writer = PdfWriter.GetInstance(document, New FileStream(pathXml.Replace(".xml", ".pdf"), FileMode.Create, FileAccess.Write, FileShare.None))
+                Dim flujo As New FileStream(pathXml.Replace(".xml", ".pdf"), FileMode.Create, FileAccess.Write, FileShare.None)
+                writer = PdfWriter.GetInstance(document, flujo)
 
                 Dim PageEventHandler As itsEvents = New itsEvents
                 writer.PageEvent = PageEventHandler
@@ -1290,9 +1299,9 @@ Public Class frmHistorial
 
                 cb.SetColorFill(BaseColor.BLACK)
 
-                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML.LastChild.ChildNodes(1).Attributes.GetNamedItem("nombre").Value, 300, 740, 0)
+                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Emisor").Attributes("nombre").Value, 300, 740, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Reg. Pat: " & vRegistroPatronal, 300, 728, 0)
-                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "RFC EMISOR: " & Registros_XML.LastChild.ChildNodes(1).Attributes.GetNamedItem("rfc").Value, 300, 716, 0)
+                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "RFC EMISOR: " & Registros_XML("cfdi:Comprobante")("cfdi:Emisor").Attributes("rfc").Value, 300, 716, 0)
                 cb.SetFontAndSize(bf, 8)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Replace(Registros_XML("cfdi:Comprobante").Attributes("fecha").Value, "T", " "), 391, 684, 0)
 
@@ -1304,8 +1313,8 @@ Public Class frmHistorial
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "RFC: " & Registros_XML("cfdi:Comprobante")("cfdi:Receptor").Attributes("rfc").Value, 300, 658, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "NSS: " & vNss, 300, 648, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "CURP: " & vCurp, 300, 638, 0)
-                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Periodo: " & frmNomina.dtFechainicioPago.Text & "-" & frmNomina.dtFechaFinPago.Text, 300, 628, 0)
-                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Dias Pagados: " & DateDiff(DateInterval.Day, frmNomina.dtFechainicioPago.Value.Date, frmNomina.dtFechaFinPago.Value.Date) + 1, 300, 618, 0)
+                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Periodo: " & nomina.GetAttribute("FechaInicialPago") & "-" & nomina.GetAttribute("FechaFinalPago"), 300, 628, 0)
+                cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Dias Pagados: " & nomina.GetAttribute("NumDiasPagados"), 300, 618, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Puesto: " & vPuesto, 300, 608, 0)
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Depto: " & vDepartamento, 300, 598, 0)
                 cb.SetFontAndSize(bf, 8)
@@ -1316,9 +1325,9 @@ Public Class frmHistorial
 
                 cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Folio Fiscal: " & Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("UUID").Value, 300, 777, 0)
 
-                Select Case vTipoComprobanteGenerado
+                Select Case Registros_XML("cfdi:Comprobante").Attributes("tipoDeComprobante").Value
                     Case "egreso"
-                        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Recibo de Nomina_" & vSerieEmisor & " " & Registros_XML("cfdi:Comprobante").Attributes("folio").Value, 300, 765, 0)
+                        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Recibo de Nomina_" & Registros_XML("cfdi:Comprobante").Attributes("serie").Value & " " & Registros_XML("cfdi:Comprobante").Attributes("folio").Value, 300, 765, 0)
 
                 End Select
 
@@ -1368,7 +1377,7 @@ Public Class frmHistorial
                 Dim x As Integer = "1"
                 posY = "540"
 
-                For Each row As DataGridViewRow In frmNomina.dgvConceptos.Rows
+                For Each row As DataGridViewRow In conceptosNomina(Registros_XML, "nomina12:Percepcion", "TipoPercepcion", "Concepto", "Clave", "ImporteGravado", "ImporteExento").Rows
 
                     If row.Cells(0).Value <> vbEmpty Then
 
@@ -1497,7 +1506,7 @@ Public Class frmHistorial
                 posY = posY - 20
                 Dim x2 As Integer = "1"
 
-                For Each row As DataGridViewRow In frmNomina.dgvDeducciones.Rows
+                For Each row As DataGridViewRow In conceptosNomina(Registros_XML, "nomina12:Deduccion", "TipoDeduccion", "Concepto", "Clave", "Importe").Rows
 
                     If row.Cells(0).Value <> vbEmpty Then
 
@@ -1654,10 +1663,10 @@ Public Class frmHistorial
                     cb.SetFontAndSize(bf, 10)
 
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vSubTotal.ToString("C"), 480, posY - 12, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, totalOtrasDeducciones.ToString("C"), 480, posY - 22, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, totalImpuestosRetenidos.ToString("C"), 480, posY - 32, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - totalOtrasDeducciones - totalImpuestosRetenidos).ToString("C"), 480, posY - 42, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - totalOtrasDeducciones - totalImpuestosRetenidos).ToString("C"), 480, posY - 52, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, otrasDeducciones.ToString("C"), 480, posY - 22, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, impuestosRetenidos.ToString("C"), 480, posY - 32, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - otrasDeducciones - impuestosRetenidos).ToString("C"), 480, posY - 42, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - otrasDeducciones - impuestosRetenidos).ToString("C"), 480, posY - 52, 0)
                     cb.SetFontAndSize(bf, 10)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Subtotal:", 460, posY - 12, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Descuento:", 460, posY - 22, 0)
@@ -1684,8 +1693,8 @@ Public Class frmHistorial
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "(Tipo de Cambio: " & vTipoCambio & ")", 50, posVI - 20, 0)
 
                     cb.SetFontAndSize(bf, 8)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "FORMA DE PAGO: " & vFormaPago, 50, posVI - 40, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "METODO DE PAGO: " & Mid(vMetodoPago, 1, 2), 50, posVI - 50, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "FORMA DE PAGO: " & Registros_XML("cfdi:Comprobante").Attributes("formaDePago").Value, 50, posVI - 40, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "METODO DE PAGO: " & Registros_XML("cfdi:Comprobante").Attributes("metodoDePago").Value, 50, posVI - 50, 0)
 
                     cb.SetColorFill(color)
                     posVI = posVI - 32 - 25
@@ -1705,7 +1714,7 @@ Public Class frmHistorial
                     cb.ClosePathStroke()
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 7)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vRegimenEmisor, 50, posVI - 12, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Emisor")("cfdi:RegimenFiscal").Attributes("Regimen").Value, 50, posVI - 12, 0)
                 Else
                     cb.EndText()
                     document.NewPage()
@@ -1724,10 +1733,10 @@ Public Class frmHistorial
                     cb.SetFontAndSize(bf, 10)
 
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vSubTotal.ToString("C"), 480, posY - 22, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, totalOtrasDeducciones.ToString("C"), 480, posY - 32, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, totalImpuestosRetenidos.ToString("C"), 480, posY - 42, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - totalOtrasDeducciones - totalImpuestosRetenidos).ToString("C"), 480, posY - 52, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - totalOtrasDeducciones - totalImpuestosRetenidos).ToString("C"), 480, posY - 62, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, otrasDeducciones.ToString("C"), 480, posY - 32, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, impuestosRetenidos.ToString("C"), 480, posY - 42, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - otrasDeducciones - impuestosRetenidos).ToString("C"), 480, posY - 52, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, (vSubTotal - otrasDeducciones - impuestosRetenidos).ToString("C"), 480, posY - 62, 0)
                     cb.SetFontAndSize(bf, 10)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Subtotal:", 460, posY - 22, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Descuento:", 460, posY - 32, 0)
@@ -1754,10 +1763,10 @@ Public Class frmHistorial
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "(Tipo de Cambio: " & vTipoCambio & ")", 50, posVI - 20, 0)
 
                     cb.SetFontAndSize(bf, 8)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "FORMA DE PAGO: " & vFormaPago, 50, posVI - 35, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "METODO DE PAGO: " & Mid(vMetodoPago, 1, 2), 50, posVI - 45, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "FORMA DE PAGO: " & Registros_XML("cfdi:Comprobante").Attributes("formaDePago").Value, 50, posVI - 35, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "METODO DE PAGO: " & Registros_XML("cfdi:Comprobante").Attributes("metodoDePago").Value, 50, posVI - 45, 0)
 
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "No. Cuenta: " & vCuenta, 300, posVI - 45, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "No. Cuenta: " & Registros_XML("cfdi:Comprobante").GetAttribute("NumCtaPago"), 300, posVI - 45, 0)
                     cb.SetColorFill(color)
                     posVI = posVI - 32
                     cb.MoveTo(40, posVI - 12)
@@ -1776,7 +1785,7 @@ Public Class frmHistorial
                     cb.ClosePathStroke()
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 7)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, vRegimenEmisor, 50, posVI - 12, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Emisor")("cfdi:RegimenFiscal").Attributes("Regimen").Value, 50, posVI - 12, 0)
                 End If
 
                 Dim posincTxt As Integer = 111
@@ -1794,7 +1803,7 @@ Public Class frmHistorial
                     cb.SetColorFill(BaseColor.WHITE)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Cadena Original del Complemento de Certificación Digital del SAT", 60, posVI - 5, 0)
 
-                    length = Len(cadena)
+                    length = Len(cadena_original_XML)
 
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 6)
@@ -1806,17 +1815,17 @@ Public Class frmHistorial
 
                     Dim posCadO As Integer = posVI - 16
                     For i As Integer = 0 To nLineas - 1
-                        array1(i) = Mid(cadena, 1 + (i * 100), 100)
+                        array1(i) = Mid(cadena_original_XML, 1 + (i * 100), 100)
                         cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, array1(i), 40, posCadO, 0)
                         posCadO = posCadO - 6
                     Next
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "No. de Serie del Certificado del SAT:  ", 410, posVI, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, noCertificadoSat, 410, posVI - 10, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value, 410, posVI - 10, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Fecha y Hora de Certificación: ", 410, posVI - 30, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, fechaCert, 410, posVI - 40, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("FechaTimbrado").Value, 410, posVI - 40, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "No. de Serie del Certificado del CSD: ", 410, posVI - 60, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, noCertificado, 410, posVI - 70, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, noCSD, 410, posVI - 70, 0)
 
                     cb.SetColorFill(color)
                     posVI = posVI - 39
@@ -1829,7 +1838,7 @@ Public Class frmHistorial
                     cb.SetFontAndSize(bf, 8)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Sello Digital del CFDI", 60, posVI - 11, 0)
                     'sello SAT
-                    length = Len(selloCFDI)
+                    length = Len(Registros_XML("cfdi:Comprobante").Attributes("sello").Value)
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.SetFontAndSize(bf, 6)
                     If (length Mod 100) > 0 Then
@@ -1839,7 +1848,7 @@ Public Class frmHistorial
                     End If
                     posCadO = posVI - 18
                     For i As Integer = 0 To nLineas - 1
-                        array1(i) = Mid(selloCFDI, 1 + (i * 100), 100)
+                        array1(i) = Mid(Registros_XML("cfdi:Comprobante").Attributes("sello").Value, 1 + (i * 100), 100)
                         cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, array1(i), 40, posCadO, 0)
                         posCadO = posCadO - 7
                     Next
@@ -1860,7 +1869,7 @@ Public Class frmHistorial
                     cb.SetColorFill(BaseColor.WHITE)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Cadena Original del Complemento de Certificación Digital del SAT", 60, posVI - 5, 0)
 
-                    length = Len(cadena)
+                    length = Len(cadena_original_XML)
                     cb.SetFontAndSize(bf, 6)
                     If (length Mod 100) > 0 Then
                         nLineas = (length / 100) + 1
@@ -1870,17 +1879,17 @@ Public Class frmHistorial
 
                     Dim posCadO As Integer = posVI - 16
                     For i As Integer = 0 To nLineas - 1
-                        array1(i) = Mid(cadena, 1 + (i * 100), 100)
+                        array1(i) = Mid(cadena_original_XML, 1 + (i * 100), 100)
                         cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, array1(i), 40, posCadO, 0)
                         posCadO = posCadO - 6
                     Next
                     cb.SetColorFill(BaseColor.BLACK)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "No. de Serie del Certificado del SAT:  ", 410, posVI - 12, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, noCertificadoSat, 410, posVI - 24, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value, 410, posVI - 24, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Fecha y Hora de Certificación: ", 410, posVI - 42, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, fechaCert, 410, posVI - 54, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("FechaTimbrado").Value, 410, posVI - 54, 0)
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "No. de Serie del Certificado del CSD: ", 410, posVI - 72, 0)
-                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, noCertificado, 410, posVI - 84, 0)
+                    cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, noCSD, 410, posVI - 84, 0)
 
                     cb.SetColorFill(color)
                     posVI = posVI - 37 - 12
@@ -1894,7 +1903,7 @@ Public Class frmHistorial
                     cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Sello Digital del CFDI", 60, posVI + 1, 0)
 
                     'sello SAT
-                    length = Len(selloCFDI)
+                    length = Len(Registros_XML("cfdi:Comprobante").Attributes("sello").Value)
                     cb.SetFontAndSize(bf, 6)
                     If (length Mod 100) > 0 Then
                         nLineas = (length / 100) + 1
@@ -1904,7 +1913,7 @@ Public Class frmHistorial
                     posCadO = posVI - 8
 
                     For i As Integer = 0 To nLineas - 1
-                        array1(i) = Mid(selloCFDI, 1 + (i * 100), 100)
+                        array1(i) = Mid(Registros_XML("cfdi:Comprobante").Attributes("sello").Value, 1 + (i * 100), 100)
                         cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, array1(i), 40, posCadO, 0)
                         posCadO = posCadO - 7
                     Next
@@ -1913,6 +1922,7 @@ Public Class frmHistorial
                 writer.Flush()
 
                 document.Close()
+                flujo.Close()
                 strProceso = "PDF Generado Correctamente"
                 agregar_proceso()
                 'Abrirlo
@@ -1935,6 +1945,17 @@ Public Class frmHistorial
         End If
 
     End Sub
+    ''' <summary>
+    ''' The stored receipt's perceptions or deductions (nodo), one row per element with the given
+    ''' attributes as cells, as the payroll form's grids lay them out: type, concept, key, amounts.
+    ''' </summary>
+    Private Function conceptosNomina(ByVal xml As XmlDocument, ByVal nodo As String, ByVal ParamArray atributos() As String) As DataGridView
+        Dim conceptos As New DataGridView With {.ColumnCount = atributos.Length}
+        For Each elemento As XmlElement In xml.GetElementsByTagName(nodo)
+            conceptos.Rows.Add(Array.ConvertAll(atributos, Function(a) elemento.GetAttribute(a)))
+        Next
+        Return conceptos
+    End Function
     Private Function PrecioLetra(ByVal value As Decimal) As String
 
         'Convertimos la parte entera a letras
@@ -2161,7 +2182,7 @@ Public Class frmHistorial
             Dim pathFile As String
 
             If factura.Contains("Nomina") Then
-                pathFile = str.Trim & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\" & factura & ".xml"
+                pathFile = str.Trim & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\" & factura & ".xml"
             Else
                 pathFile = str.Trim & "\TALVEBEX\facturacion\" & rfc & "\" & factura & "\" & factura & ".xml"
             End If
