@@ -22,8 +22,8 @@ Public Class frmCorreoTalvebex
             str_select = "SELECT DISTINCT EMPRESA FROM EMISORES ORDER BY EMPRESA asc"
             da.SelectCommand = New MySqlCommand(str_select, cn)
             da.Fill(ds)
-            cboEmisor.DataSource = ds.Tables(0)
             cboEmisor.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+            cboEmisor.DataSource = ds.Tables(0)
         Catch ex As Exception
             MsgBox("Error" + ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
@@ -220,6 +220,7 @@ Public Class frmCorreoTalvebex
 
                 End If
 
+                mme.Body = cuerpo ' Mono sends a lone alternate view without a body without its images
                 mme.AlternateViews.Add(av)
 
             Else
@@ -256,6 +257,7 @@ Public Class frmCorreoTalvebex
 
                 av.LinkedResources.Add(logo)
 
+                mme.Body = cuerpo
                 mme.AlternateViews.Add(av)
             End If
 

@@ -166,8 +166,8 @@ Public Class frmEmail
         Try
 
             ' MailAddressCollection.Add accepts a comma-separated list. An empty or malformed
-            ' address throws ArgumentException or FormatException, and the SmtpException handler
-            ' below does not catch either one.
+            ' address throws ArgumentException or FormatException, which the SmtpException handler
+            ' below does not catch: RunWorkerCompleted shows it.
             msgM.To.Add(txtPara.Text.Trim())
             ' CC is added only when the box is non-empty, because Add rejects an empty string.
             If txtCc.Text <> "" Then
@@ -193,7 +193,7 @@ Public Class frmEmail
                     ' A factura name containing "Nomina" selects the nomina folder. For example,
                     ' factura "F100" with rfc "ABC" gives str\TALVEBEX\facturacion\ABC\F100\F100.xml.
                     If factura.Contains("Nomina") Then
-                        ruta_archivo = str.Trim() & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\" & factura & ".xml"
+                        ruta_archivo = str.Trim() & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\" & factura & ".xml"
                     Else
                         ruta_archivo = str.Trim() & "\TALVEBEX\facturacion\" & rfc & "\" & factura & "\" & factura & ".xml"
                     End If
@@ -217,7 +217,7 @@ Public Class frmEmail
                     Dim ruta_archivo As String
 
                     If factura.Contains("Nomina") Then
-                        ruta_archivo = str.Trim() & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\" & factura & ".pdf"
+                        ruta_archivo = str.Trim() & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\" & factura & ".pdf"
                     Else
                         ruta_archivo = str.Trim() & "\TALVEBEX\facturacion\" & rfc & "\" & factura & "\" & factura & ".pdf"
                     End If
@@ -241,7 +241,7 @@ Public Class frmEmail
                     If factura.Contains("Nomina") Then
                         ' "CANCELACION" is appended directly with no separator, e.g.
                         ' F100CANCELACION.pdf.
-                        ruta_archivo = str.Trim() & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\" & factura & "CANCELACION.pdf"
+                        ruta_archivo = str.Trim() & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\" & factura & "CANCELACION.pdf"
                     Else
                         ruta_archivo = str.Trim() & "\TALVEBEX\facturacion\" & rfc & "\" & factura & "\" & factura & "CANCELACION.pdf"
                     End If
@@ -299,7 +299,9 @@ Public Class frmEmail
                 viewHtml.LinkedResources.Add(imagenLogo)
             End If
 
-            ' The body exists only as this HTML alternate view, and msgM.Body stays empty.
+            ' The same HTML also goes as the body: Mono's SmtpClient sends a lone alternate view
+            ' without a body as the body alone and drops its linked logo.
+            msgM.Body = texto
             msgM.AlternateViews.Add(viewHtml)
 
         Catch ex As SmtpException
@@ -315,7 +317,7 @@ Public Class frmEmail
             ' archivo_error and strProceso are both set before agregar_proceso runs, on success
             ' and on failure alike.
             If factura.Contains("Nomina") Then
-                archivo_error = str.Trim() & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\" & factura & ".txt"
+                archivo_error = str.Trim() & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\" & factura & ".txt"
             Else
                 archivo_error = str.Trim() & "\TALVEBEX\facturacion\" & rfc & "\" & factura & "\" & factura & ".txt"
             End If
@@ -331,7 +333,7 @@ Public Class frmEmail
             MessageBox.Show(ex.ToString(), "Error!", MessageBoxButtons.OK)
 
             If factura.Contains("Nomina") Then
-                archivo_error = str.Trim() & "\TALVEBEX\nomina\" & rfc & "\" & factura & "\" & factura & ".txt"
+                archivo_error = str.Trim() & "\TALVEBEX\Nomina\" & rfc & "\" & factura & "\" & factura & ".txt"
             Else
                 archivo_error = str.Trim() & "\TALVEBEX\facturacion\" & rfc & "\" & factura & "\" & factura & ".txt"
             End If
@@ -344,7 +346,9 @@ Public Class frmEmail
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-
+        If e.Error IsNot Nothing Then
+            MsgBox("Error:" & e.Error.Message, MsgBoxStyle.Critical, "Error")
+        End If
     End Sub
 
 End Class
