@@ -502,9 +502,45 @@ Public Class frmMdi
 
     Private Sub btnNuevoRecibo_Click(sender As Object, e As EventArgs) Handles btnNuevoRecibo.Click
         frmNomina.MdiParent = Me
-        frmNomina.Show()
-        ' Here the index is set after Show, while the invoice buttons set it before.
+        ' Set before Show, as the invoice buttons do: a branch loaded by Load reads it for its folio.
         frmNomina.cboTipoComprobante.SelectedIndex = 0
+        frmNomina.Show()
+    End Sub
+
+    Private Sub btnAgregarConcepto_Click(sender As Object, e As EventArgs) Handles btnAgregarConcepto.Click
+        ' Tabs 2 to 5 enable this button. As Enter on the tab's last field, it checks the tab's
+        ' fields, adds the row with that tab's agregar* and clears the fields.
+        Dim lleno As Boolean
+        Dim campos() As Control
+        Dim agregar As Action
+        With frmNomina
+            Select Case .tabFacturacion.SelectedIndex
+                Case 2
+                    lleno = .txtImporteExento.Text <> "" Or (.txtImporteGravado.Text <> "" And .cboDescripcion.Text <> "")
+                    campos = {.txtClavePropia, .cboDescripcion, .txtTipo, .txtImporteGravado, .txtImporteExento}
+                    agregar = AddressOf .agregarConcepto
+                Case 3
+                    lleno = .txtImporteGravadoDeducciones.Text <> "" And .cboDescripcionDeducciones.Text <> ""
+                    campos = {.txtClavePropiaDeducciones, .cboDescripcionDeducciones, .txtTipoDeducciones, .txtImporteGravadoDeducciones}
+                    agregar = AddressOf .agregarDeduccion
+                Case 4
+                    lleno = .txtImporteDescuento.Text <> "" Or (.txtDiasIncapacidad.Text <> "" And .cboIncapacidades.Text <> "")
+                    campos = {.cboIncapacidades, .txtTipoIncapacidad, .txtDiasIncapacidad, .txtImporteDescuento}
+                    agregar = AddressOf .agregarIncapacidad
+                Case 5
+                    lleno = .txtImporteHorasExtras.Text <> "" Or (.txtNumeroHorasExtras.Text <> "" And .cboHorasExtras.Text <> "")
+                    campos = {.cboHorasExtras, .txtNumeroHorasExtras, .txtNumeroDiasExtras, .txtImporteHorasExtras}
+                    agregar = AddressOf .agregarHorasExtras
+            End Select
+            If lleno Then
+                agregar()
+                For Each campo In campos
+                    campo.Text = String.Empty
+                Next
+            Else
+                MsgBox("Llena los campo", vbCritical, "Error")
+            End If
+        End With
     End Sub
 
     Private Sub btnVizualizarRecibo_Click(sender As Object, e As EventArgs) Handles btnVizualizarRecibo.Click
@@ -537,6 +573,8 @@ Public Class frmMdi
                 asignar_valores_Nomina()
                 frmNomina.generarReciboTmbrado()
                 If bolError = False Then
+                    frmEmail.MdiParent = Me
+                    frmEmail.Show()
                 End If
             End If
         End If

@@ -255,7 +255,7 @@ Partial Public Class frmNomina
 
             Dim subTotalPrecioGravado As Decimal = (0)
 
-            subTotalPrecioGravado = CDec(txtImporteDescuento.Text)
+            If txtImporteDescuento.Text <> "" Then subTotalPrecioGravado = CDec(txtImporteDescuento.Text)
             dgvIncapacidades.Rows.Add(txtTipoIncapacidad.Text, cboIncapacidades.Text, txtDiasIncapacidad.Text, subTotalPrecioGravado.ToString("C"))
             cboIncapacidades.Focus()
         End If
@@ -274,7 +274,7 @@ Partial Public Class frmNomina
 
             Dim subTotalPrecioGravado As Decimal = (0)
 
-            subTotalPrecioGravado = CDec(txtImporteHorasExtras.Text)
+            If txtImporteHorasExtras.Text <> "" Then subTotalPrecioGravado = CDec(txtImporteHorasExtras.Text)
             dgvHorasExtras.Rows.Add(cboHorasExtras.Text, txtNumeroDiasExtras.Text, txtNumeroHorasExtras.Text, subTotalPrecioGravado.ToString("C"))
             cboIncapacidades.Focus()
         End If
@@ -534,8 +534,8 @@ Partial Public Class frmNomina
     End Sub
 
     Private Sub cboIncapacidades_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboIncapacidades.SelectedIndexChanged
-        ' Disability types use only the first character of the selection.
-        txtTipoIncapacidad.Text = Mid(cboIncapacidades.Text, "1", "1")
+        ' The disability type is the two-digit code that starts the selection, e.g. "02".
+        txtTipoIncapacidad.Text = Mid(cboIncapacidades.Text, "1", "2")
 
     End Sub
 

@@ -8,7 +8,7 @@ Imports ProFact.TimbraCFDI
 Partial Public Class frmNomina
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmNomina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmNomina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Binding cboNombre's DataSource selects the first issuer and raises SelectedIndexChanged.
         ' The issuer list must be loaded before the terminal branches set cboNombre.Text, or no
         ' item matches.
@@ -132,8 +132,8 @@ Partial Public Class frmNomina
             consulta = "SELECT DISTINCT EMPRESA FROM EMISORES ORDER BY EMPRESA asc"
             da.SelectCommand = New MySqlCommand(consulta, cnn)
             da.Fill(ds)
-            cboNombre.DataSource = ds.Tables(0)
             cboNombre.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+            cboNombre.DataSource = ds.Tables(0)
 
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
@@ -191,7 +191,7 @@ Partial Public Class frmNomina
         ' Nomina_A12.xml", so reusing a folio reuses the file name.
         Archivo_XML = "Recibo Nomina_" & vSerieEmisor & vFolio & ".xml"
         Dim RutaArchivo As String = vRfcEmisor
-        reciboNomina = "Recibo Nomina_" & vSerieEmisor & vFolio
+        factura = "Recibo Nomina_" & vSerieEmisor & vFolio
         rfc = vRfcEmisor
         cliente = vEmpresaReceptor
         estado = "ACTIVA"
@@ -204,7 +204,7 @@ Partial Public Class frmNomina
         Dim tipo As String = "egreso"
         Archivo_XML = "Recibo Nomina_" & vSerieEmisor & vFolio & ".xml"
         Dim RutaArchivo As String = vRfcEmisor
-        reciboNomina = "Recibo Nomina_" & vSerieEmisor & vFolio
+        factura = "Recibo Nomina_" & vSerieEmisor & vFolio
         rfc = vRfcEmisor
         cliente = vEmpresaReceptor
         estado = "ACTIVA"
@@ -272,10 +272,13 @@ Partial Public Class frmNomina
                 txtNoExt.Text = ds.Tables("EMISORES").Rows(0).Item("NOEXT").ToString.Trim
                 txtPais.Text = ds.Tables("EMISORES").Rows(0).Item("PAIS").ToString.Trim
                 txtSerie.Text = ds.Tables("EMISORES").Rows(0).Item("SERIE").ToString.Trim
+                ' Kept as frmFacturacion keeps them, for chkMatriz_CheckedChanged to put back.
+                vSerieEmisor = txtSerie.Text
                 ' The trimmed FOLIO_EGRESO string plus 1 goes through numeric conversion, so "41"
                 ' becomes "42". An empty or non-numeric folio throws, and the Catch then leaves
                 ' REGIMEN, EXPEDICION and the certificate, key and logo values unset.
                 txtFolio.Text = CStr(ds.Tables("EMISORES").Rows(0).Item("FOLIO_EGRESO").ToString.Trim + 1)
+                vFolioIngreso = txtFolio.Text
                 txtRegFisc.Text = ds.Tables("EMISORES").Rows(0).Item("REGIMEN").ToString.Trim
                 txtExpedicion.Text = ds.Tables("EMISORES").Rows(0).Item("EXPEDICION").ToString.Trim
                 rutacert = ds.Tables("EMISORES").Rows(0).Item("CERT").ToString.Trim

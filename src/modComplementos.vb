@@ -512,7 +512,8 @@ Module modComplementos
             Else
                 nomComplemento.Receptor.RiesgoPuestoSpecified = False
             End If
-            nomComplemento.Receptor.PeriodicidadPago = modNomina.vPeriodoPago
+            ' Nómina E (TIPO_NOMINA 1) lists only period 99, whose catalogue position is 10.
+            nomComplemento.Receptor.PeriodicidadPago = If(modNomina.vTipoNomina = "1", "10", modNomina.vPeriodoPago)
             If modNomina.vBanco <> String.Empty Then
                 nomComplemento.Receptor.Banco = CInt(modNomina.vBanco)
                 nomComplemento.Receptor.BancoSpecified = True
@@ -557,9 +558,9 @@ Module modComplementos
                     End If
                     nomComplemento.Percepciones.Percepcion(n - 1) = New Profact.TimbraCFDI33.NominaPercepcionesPercepcion
 
-                    ' Grid columns for perceptions are: 1 concept, 2 key, 3 taxed amount, 4 exempt
-                    ' amount, 5 type.
-                    nomComplemento.Percepciones.Percepcion(n - 1).TipoPercepcion = row.Cells(5).Value.ToString
+                    ' Grid columns for perceptions are: 0 SAT type, 1 concept, 2 key, 3 taxed amount,
+                    ' 4 exempt amount, 5 the description's combo index.
+                    nomComplemento.Percepciones.Percepcion(n - 1).TipoPercepcion = row.Cells(0).Value.ToString
                     nomComplemento.Percepciones.Percepcion(n - 1).Clave = row.Cells(2).Value.ToString
                     nomComplemento.Percepciones.Percepcion(n - 1).Concepto = row.Cells(1).Value.ToString
                     nomComplemento.Percepciones.Percepcion(n - 1).ImporteGravado = CDec(row.Cells(3).Value.ToString)
@@ -590,8 +591,9 @@ Module modComplementos
                 If row.Cells(0).Value <> vbEmpty Then
                     nomComplemento.Deducciones.Deduccion(m - 1) = New Profact.TimbraCFDI33.NominaDeduccionesDeduccion
 
-                    ' Grid columns for deductions are: 1 concept, 2 key, 3 amount, 4 type.
-                    nomComplemento.Deducciones.Deduccion(m - 1).TipoDeduccion = row.Cells(4).Value.ToString
+                    ' Grid columns for deductions are: 0 SAT type, 1 concept, 2 key, 3 amount, 4 combo
+                    ' index.
+                    nomComplemento.Deducciones.Deduccion(m - 1).TipoDeduccion = row.Cells(0).Value.ToString
                     nomComplemento.Deducciones.Deduccion(m - 1).Clave = row.Cells(2).Value.ToString
                     nomComplemento.Deducciones.Deduccion(m - 1).Concepto = row.Cells(1).Value.ToString
                     nomComplemento.Deducciones.Deduccion(m - 1).Importe = CDec(row.Cells(3).Value.ToString)

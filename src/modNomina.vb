@@ -107,6 +107,9 @@ Module modNomina
         vSubTotal = totalPercepciones + totalOtrosPagos
         vTotal = (totalPercepciones + totalOtrosPagos) - totalImpuestosRetenidos - totalOtrasDeducciones
         bolNomina = True
+        ' A receipt carries none of the taxes or complements an invoice made before may have left.
+        bolIva = False : bolIeps = False : bolIvaRetenido = False : bolIsr = False : bolComplemento = False
+        vIVA = 0 : vIEPS = 0 : vIVARetenido = 0
 
     End Sub
 
@@ -1697,11 +1700,10 @@ Module modNomina
             cm.Parameters.AddWithValue("@subtotal", vSubTotal.ToString("C"))
             cm.Parameters.AddWithValue("@iva", CStr(vIVA))
             cm.Parameters.AddWithValue("@ieps", CStr(vIEPS))
-            cm.Parameters.AddWithValue("@ivaRet", CStr(totalImpuestosRetenidos))
-            cm.Parameters.AddWithValue("@isrRet", CStr(vISRRetenido))
-            ' Example: subtotal 5200 with vDescuento 10, vIVA 0 and vIEPS 0 gives 5200 - 520 =
-            ' 4680.
-            cm.Parameters.AddWithValue("@total", ((vSubTotal - (vSubTotal * (vDescuento / 100))) + vIVA - vIEPS).ToString("C"))
+            cm.Parameters.AddWithValue("@ivaRet", CStr(vIVARetenido))
+            ' The ISR withheld from the employee, and the net pay as the total.
+            cm.Parameters.AddWithValue("@isrRet", CStr(totalImpuestosRetenidos))
+            cm.Parameters.AddWithValue("@total", vTotal.ToString("C"))
             cm.Parameters.AddWithValue("@moneda", frmNomina.cboMoneda.Text)
             cm.Parameters.AddWithValue("@tipoCambio", frmNomina.cboTipoCambio.Text)
             cm.Parameters.AddWithValue("@descuento", CStr(totalOtrasDeducciones))
