@@ -43,8 +43,8 @@ Public Class frmEmpleados
             sql = "SELECT DISTINCT NOMBRE FROM EMPLEADOS ORDER BY NOMBRE asc"
             DataAdapter.SelectCommand = New MySqlCommand(sql, conn)
             DataAdapter.Fill(DataSet)
-            cboNombre.DataSource = DataSet.Tables(0)
             cboNombre.DisplayMember = DataSet.Tables(0).Columns(0).Caption.ToString
+            cboNombre.DataSource = DataSet.Tables(0)
 
 
         Catch ex As Exception
@@ -168,6 +168,8 @@ Public Class frmEmpleados
         For Each ctrl As Control In pnlEmpleados.Controls
             ctrl.Enabled = True
         Next
+        ' Guardar disables these three; a new employee needs them again.
+        txtRfc.Enabled = True : txtNss.Enabled = True : txtCurp.Enabled = True
         btnGuardar.Enabled = True
         btnCancelar.Enabled = True
         btnNuevo.Enabled = False
@@ -279,9 +281,8 @@ Public Class frmEmpleados
                         command.Parameters.AddWithValue("@riesgo_trabajo", CStr(cboRiesgoTrabajo.SelectedIndex))
                         command.Parameters.AddWithValue("@sueldo_diario", txtSueldoDiario.Text)
                         command.Parameters.AddWithValue("@emisor", cboEmisor.Text)
-                        ' The bank list is not in code order, since "670 LIBERTAD" follows "902
-                        ' INDEVAL". Because the position is what gets saved, sorting the list
-                        ' would remap every stored bank.
+                        ' The position is what gets saved and what the Nómina complement writes as
+                        ' the SAT code, so this list and the others keep the catalogue's order.
                         command.Parameters.AddWithValue("@banco", CStr(cboBanco.SelectedIndex))
                         command.Parameters.AddWithValue("@tipo_nomina", CStr(cboTipoNomina.SelectedIndex))
                         command.Parameters.AddWithValue("@clave_entidad", CStr(cboClaveEntidad.SelectedIndex))
