@@ -83,7 +83,7 @@ Public Class frmCalculadoraIsr
         Dim ds As New DataSet
         Dim sql As String
 
-        Dim strConn As String = "server=203.0.113.10;database=nomina_Expedientes;User Id=<db-user>;password=<db-password>;Integrated Security=True"
+        Dim strConn As String = System.Configuration.ConfigurationManager.ConnectionStrings("conexionIsr").ConnectionString
 
         Try
             cnn.ConnectionString = strConn
@@ -123,7 +123,7 @@ Public Class frmCalculadoraIsr
         Dim ds As New DataSet
         Dim sql As String
 
-        Dim strConn As String = "server=203.0.113.10;database=nomina_Expedientes;User Id=<db-user>;password=<db-password>;Integrated Security=True"
+        Dim strConn As String = System.Configuration.ConfigurationManager.ConnectionStrings("conexionIsr").ConnectionString
 
         Try
             cnn.ConnectionString = strConn
