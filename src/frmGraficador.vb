@@ -44,10 +44,10 @@ Public Class frmGraficador
                     strQuery = "SELECT  ID,CLIENTE,RFC,FACTURA,ESTADO,UUDI,FECHA,SUBTOTAL,IVA,TOTAL,MONEDA,TIPOCAMBIO,DIASCREDITO,FEC_VENCIMIENTO,FEC_CANCELACION,FAMILIA,METODO_PAGO,PERSONA" & " FROM FACTURACION WHERE CLIENTE = @dato  AND FECHA LIKE CONCAT('%', @fecha, '%') "
                     miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                     miadapater.SelectCommand.Parameters.AddWithValue("@dato", cboDatos.Text)
-                    ' The parameter is the month number and year joined by a slash, unpadded.
-                    ' March 2015 gives "3/2015", and the LIKE keeps rows whose FECHA text contains
-                    ' that piece anywhere.
-                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", cboMes.SelectedIndex + 1 & "/" & cboAño.Text.Trim)
+                    ' The parameter is the two-digit month and year joined by a slash. March 2015
+                    ' gives "03/2015", and the LIKE keeps rows whose FECHA text contains that piece
+                    ' anywhere.
+                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", Format(cboMes.SelectedIndex + 1, "00") & "/" & cboAño.Text.Trim)
                     miadapater.Fill(mds2)
                     Dim dtsource As DataTable = mds2.Tables(0)
                     dtDatos = mds2.Tables(0)
@@ -59,7 +59,7 @@ Public Class frmGraficador
                     strQuery = "SELECT  ID,CLIENTE,RFC,FACTURA,ESTADO,UUDI,FECHA,SUBTOTAL,IVA,TOTAL,MONEDA,TIPOCAMBIO,DIASCREDITO,FEC_VENCIMIENTO,FEC_CANCELACION,FAMILIA,METODO_PAGO,PERSONA" & " FROM FACTURACION WHERE ESTADO = @dato  AND FECHA LIKE CONCAT('%', @fecha, '%') "
                     miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                     miadapater.SelectCommand.Parameters.AddWithValue("@dato", cboDatos.Text)
-                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", cboMes.SelectedIndex + 1 & "/" & cboAño.Text.Trim)
+                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", Format(cboMes.SelectedIndex + 1, "00") & "/" & cboAño.Text.Trim)
                     miadapater.Fill(mds2)
                     Dim dtsource As DataTable = mds2.Tables(0)
                     dtDatos = mds2.Tables(0)
@@ -70,7 +70,7 @@ Public Class frmGraficador
                     strQuery = "SELECT  ID,CLIENTE,RFC,FACTURA,ESTADO,UUDI,FECHA,SUBTOTAL,IVA,TOTAL,MONEDA,TIPOCAMBIO,DIASCREDITO,FEC_VENCIMIENTO,FEC_CANCELACION,FAMILIA, METODO_PAGO,PERSONA" & " FROM FACTURACION WHERE RFC = @dato  AND FECHA LIKE CONCAT('%', @fecha, '%') "
                     miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                     miadapater.SelectCommand.Parameters.AddWithValue("@dato", cboDatos.Text)
-                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", cboMes.SelectedIndex + 1 & "/" & cboAño.Text.Trim)
+                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", Format(cboMes.SelectedIndex + 1, "00") & "/" & cboAño.Text.Trim)
                     miadapater.Fill(mds2)
                     Dim dtsource As DataTable = mds2.Tables(0)
                     dtDatos = mds2.Tables(0)
@@ -81,7 +81,7 @@ Public Class frmGraficador
                     strQuery = "SELECT  ID,CLIENTE,RFC,FACTURA,ESTADO,UUDI,FECHA,SUBTOTAL,IVA,TOTAL,MONEDA,TIPOCAMBIO,DIASCREDITO,FEC_VENCIMIENTO,FEC_CANCELACION,FAMILIA,METODO_PAGO,PERSONA" & " FROM FACTURACION WHERE FAMILIA = @dato  AND FECHA LIKE CONCAT('%', @fecha, '%') "
                     miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                     miadapater.SelectCommand.Parameters.AddWithValue("@dato", cboDatos.Text)
-                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", cboMes.SelectedIndex + 1 & "/" & cboAño.Text.Trim)
+                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", Format(cboMes.SelectedIndex + 1, "00") & "/" & cboAño.Text.Trim)
                     miadapater.Fill(mds2)
                     Dim dtsource As DataTable = mds2.Tables(0)
                     dtDatos = mds2.Tables(0)
@@ -92,7 +92,7 @@ Public Class frmGraficador
                     strQuery = "SELECT  ID,CLIENTE,RFC,FACTURA,ESTADO,UUDI,FECHA,SUBTOTAL,IVA,TOTAL,MONEDA,TIPOCAMBIO,DIASCREDITO,FEC_VENCIMIENTO,FEC_CANCELACION,FAMILIA,METODO_PAGO,PERSONA" & " FROM FACTURACION WHERE METODO_PAGO = @dato  AND FECHA LIKE CONCAT('%', @fecha, '%') "
                     miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                     miadapater.SelectCommand.Parameters.AddWithValue("@dato", cboDatos.Text)
-                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", cboMes.SelectedIndex + 1 & "/" & cboAño.Text.Trim)
+                    miadapater.SelectCommand.Parameters.AddWithValue("@fecha", Format(cboMes.SelectedIndex + 1, "00") & "/" & cboAño.Text.Trim)
                     miadapater.Fill(mds2)
                     Dim dtsource As DataTable = mds2.Tables(0)
                     dtDatos = mds2.Tables(0)
@@ -239,16 +239,16 @@ Public Class frmGraficador
 
             ' Each entry is compared with METODO_PAGO by exact equality, so the spelling and
             ' accents must match the stored values.
-            cboDatos.Items.Add("Efectivo")
-            cboDatos.Items.Add("Cheque nominativo")
-            cboDatos.Items.Add("Transferencia electronica de fondos")
-            cboDatos.Items.Add("Tarjeta de Crédito")
-            cboDatos.Items.Add("Monedero electrónico")
-            cboDatos.Items.Add("Dinero electrónico")
-            cboDatos.Items.Add("Vales de despensa")
-            cboDatos.Items.Add("Tarjeta de débito")
-            cboDatos.Items.Add("Tarjeta de servicio")
-            cboDatos.Items.Add("Otros")
+            cboDatos.Items.Add("01 Efectivo")
+            cboDatos.Items.Add("02 Cheque nominativo")
+            cboDatos.Items.Add("03 Transferencia electronica de fondos")
+            cboDatos.Items.Add("04 Tarjeta de Crédito")
+            cboDatos.Items.Add("05 Monedero electrónico")
+            cboDatos.Items.Add("06 Dinero electrónico")
+            cboDatos.Items.Add("08 Vales de despensa")
+            cboDatos.Items.Add("28 Tarjeta de débito")
+            cboDatos.Items.Add("29 Tarjeta de servicio")
+            cboDatos.Items.Add("99 Otros")
 
         Else
         End If
@@ -299,8 +299,8 @@ Public Class frmGraficador
         ' The name is stamped to the second, for example reporte05032015_142530.pdf. Two exports
         ' in the same second share one path, and FileMode.Create overwrites it.
         Dim archivoPDF As String = str.Trim & "\TALVEBEX\Reportes\reporte" & Format(Now, "ddMMyyyy_HHmmss") & ".pdf"
-        ' This runs outside the Try. A missing Reportes folder raises the IO exception directly
-        ' instead of the wrapped message.
+        ' This runs outside the Try, after the Reportes folder is made when missing.
+        Directory.CreateDirectory(str.Trim & "\TALVEBEX\Reportes")
         fs = File.Create(str.Trim & "\TALVEBEX\Reportes\reporte" & Format(Now, "ddMMyyyy_HHmmss") & ".pdf")
         fs.Close()
 
@@ -486,7 +486,7 @@ Public Class frmGraficador
                 strQuery = "Select  CLIENTE,RFC,FACTURA,ESTADO,UUDI,FECHA,SUBTOTAL,IVA,TOTAL,MONEDA,TIPOCAMBIO,DIASCREDITO,FEC_VENCIMIENTO,FEC_CANCELACION,FAMILIA,COMENTARIO" & " FROM FACTURACION WHERE COMENTARIO Like CONCAT('%', @buscar, '%')  AND FECHA LIKE CONCAT('%', @fecha, '%') "
                 miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                 miadapater.SelectCommand.Parameters.AddWithValue("@buscar", txtBuscar.Text)
-                miadapater.SelectCommand.Parameters.AddWithValue("@fecha", cboMes.SelectedIndex + 1 & "/" & cboAño.Text.Trim)
+                miadapater.SelectCommand.Parameters.AddWithValue("@fecha", Format(cboMes.SelectedIndex + 1, "00") & "/" & cboAño.Text.Trim)
                 miadapater.Fill(mds2)
                 Dim dtsource As DataTable = mds2.Tables(0)
                 dtDatos = mds2.Tables(0)

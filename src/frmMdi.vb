@@ -347,8 +347,8 @@ Public Class frmMdi
 
     Private Sub btnGenerarXls_Click(sender As Object, e As EventArgs) Handles btnGenerarXls.Click
         MsgBox("Se esta generando el documento en Excel, no cerrar la aplicacion hasta que finalice", vbInformation, "Generacion de Excel")
-        ' The argument reaches DoWork as e.Argument, which DoWork does not read. The export runs
-        ' on the worker thread, not the UI thread.
+        ' The argument reaches DoWork as e.Argument, which DoWork does not read. DoWork hands the
+        ' export to the UI thread, whose frmGraficador is the form on screen.
         bgWorkGraficaExcel.RunWorkerAsync(2000)
     End Sub
 
@@ -434,7 +434,7 @@ Public Class frmMdi
     End Sub
 
     Private Sub bgWorkGraficaExcel_DoWork(sender As Object, e As DoWorkEventArgs) Handles bgWorkGraficaExcel.DoWork
-        GridAExcel(frmGraficador.dgvOp)
+        Invoke(Sub() GridAExcel(frmGraficador.dgvOp))
     End Sub
 
 

@@ -1,0 +1,113 @@
+Imports System.IO
+Imports Facturacion.My
+Imports iTextSharp.text.pdf
+
+''' <summary>
+''' Reports (ribbon REPORTES, frmGraficador) over invoices of the test's own customer: two in
+''' January 2016 and one in November 2016, stored as the program writes them.
+''' </summary>
+Public Class ReportesPruebas
+    Implements IDisposable
+
+    Private ReadOnly cliente As String = "REPORTES " & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private mdi As frmMdi
+    Private frm As frmGraficador
+
+    Public Sub New()
+        Ejecutar("INSERT INTO CUENTAS (NOMBRE, FAMILIA) VALUES (@p0, @p0)", cliente)
+        For Each f In {"A1|15/01/2016", "A2|31/01/2016", "A3|15/11/2016"}
+            Ejecutar("INSERT INTO FACTURACION (CLIENTE, RFC, FACTURA, FECHA, SUBTOTAL, TOTAL, MONEDA, FAMILIA, METODO_PAGO) " &
+                     "VALUES (@p0, 'RPT010101AAA', @p1, @p2, '$1,234.50', '$1,432.02', 'MXN', @p0, '01 Efectivo')",
+                     cliente, cliente & "-" & f.Split("|"c)(0), f.Split("|"c)(1))
+        Next
+        mdi = IniciarSesion("admin", "admin")
+        Clic(mdi.btnReportes)
+        frm = MyProject.Forms.frmGraficador
+    End Sub
+
+    ''' <summary>A user's search: year, month (0 = Enero), report type, value, then BUSCAR DATOS.</summary>
+    Private Sub Buscar(mes As Integer, tipo As String, dato As String)
+        frm.cboAño.Text = "2016"
+        frm.cboMes.SelectedIndex = mes
+        frm.cboTipoReporte.Text = tipo
+        frm.cboDatos.Text = dato
+        Clic(mdi.btnBuscarDatos)
+    End Sub
+
+    Private Function Facturas() As List(Of String)
+        Return frm.dgvOp.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("FACTURA").Value)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub BuscarDatosLlenaLaRejillaConLasFacturasDelClienteEnElMes()
+        Buscar(0, "CLIENTE", cliente)
+        Assert.Equal({cliente & "-A1", cliente & "-A2"}, Facturas())
+        Assert.Equal("$1,432.02", frm.dgvOp.Rows(0).Cells("TOTAL").Value)
+    End Sub
+
+    <Fact>
+    Public Sub ElReportePorMetodoDePagoEncuentraLoQueGuardanLasFacturas()
+        Buscar(10, "METODO DE PAGO", "")
+        frm.cboDatos.SelectedIndex = 0 ' the list's first entry: cash
+        Clic(mdi.btnBuscarDatos)
+        Assert.Contains(cliente & "-A3", Facturas())
+    End Sub
+
+    <Fact>
+    Public Sub GraficarDibujaUnaSeriePorBusquedaGuardada()
+        Buscar(0, "CLIENTE", cliente)
+        Clic(mdi.btnGraficar)
+        Buscar(10, "CLIENTE", cliente)
+        Clic(mdi.btnGraficar)
+        Assert.Equal({"REPORTE CLIENTE - " & cliente & " - Enero", "REPORTE CLIENTE - " & cliente & " - Noviembre"},
+                     frm.chrOp.Series.Select(Function(s) s.Name))
+        Assert.Equal({2.0, 1.0}, frm.chrOp.Series.Select(Function(s) s.Points.Single().YValues(0)))
+        Assert.Equal(2, contTablas)
+        Assert.Equal(1, dtTotal(1).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ImprimirEscribeElPdfConLasTablasYLaGrafica()
+        Buscar(0, "CLIENTE", cliente)
+        Clic(mdi.btnGraficar)
+        Clic(mdi.btnImprimir)
+        Dim pdf = Directory.GetFiles(Path.Combine(Datos, "TALVEBEX", "Reportes"), "reporte*.pdf").Max()
+        Assert.Matches("reporte\d{8}_\d{6}\.pdf$", pdf)
+        ' iTextSharp.LGPLv2.Core closes not the file it wrote (its OutputStreamCounter keeps it): the finalizer does.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        Dim lector As New PdfReader(pdf)
+        Assert.Equal(2, lector.NumberOfPages)
+        Dim pagina1 = Text.Encoding.ASCII.GetString(lector.GetPageContent(1))
+        Assert.Contains("(REPORTE CLIENTE - " & cliente & " - Enero)", pagina1)
+        Assert.Contains("(31/01/2016)", pagina1)
+        ' Page 2 shows the chart's image, as large as the chart on screen.
+        Dim imagenes = lector.GetPageN(2).GetAsDict(PdfName.Resources).GetAsDict(PdfName.Xobject)
+        Assert.Contains(frm.chrOp.Width, imagenes.Keys.Cast(Of PdfName).Select(Function(k) CType(PdfReader.GetPdfObject(imagenes.Get(k)), PdfDictionary).GetAsNumber(PdfName.Width).IntValue))
+    End Sub
+
+    <Fact>
+    Public Sub GenerarXlsEscribeUnaHojaPorTablaConLasFilasDeLaRejilla()
+        Buscar(0, "CLIENTE", cliente)
+        Clic(mdi.btnGraficar)
+        Buscar(10, "CLIENTE", cliente)
+        Clic(mdi.btnGraficar)
+        Dim hojas = {0, 1}.Select(Function(i) Path.Combine(Datos, "excel", "Reporte CLIENTE" & i & ".csv")).ToArray()
+        Array.ForEach(hojas, AddressOf File.Delete)
+        Clic(mdi.btnGenerarXls)
+        Dim fin = Now.AddSeconds(10)
+        Do While Not Mensajes.Any(Function(m) m.StartsWith("Excel |")) AndAlso Now < fin
+            Esperar(100)
+        Loop
+        Dim filas = hojas.Select(Function(h) File.ReadAllLines(h)).ToArray()
+        Assert.StartsWith("ID,CLIENTE,RFC,FACTURA,", filas(0)(0))
+        Assert.Equal({cliente & "-A1", cliente & "-A2"}, filas(0).Skip(1).Select(Function(l) l.Split(","c)(3)))
+        Assert.Equal({cliente & "-A3"}, filas(1).Skip(1).Select(Function(l) l.Split(","c)(3)))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Cerrar()
+        Ejecutar("DELETE FROM FACTURACION WHERE CLIENTE = @p0", cliente)
+        Ejecutar("DELETE FROM CUENTAS WHERE NOMBRE = @p0", cliente)
+    End Sub
+End Class
