@@ -34,6 +34,14 @@ Public Class ReportesPruebas
         Clic(mdi.btnBuscarDatos)
     End Sub
 
+    ''' <summary>The customer's report for each month (0 = Enero), each one charted with GRAFICAR.</summary>
+    Private Sub Graficar(ParamArray meses() As Integer)
+        For Each mes In meses
+            Buscar(mes, "CLIENTE", cliente)
+            Clic(mdi.btnGraficar)
+        Next
+    End Sub
+
     Private Function Facturas() As List(Of String)
         Return frm.dgvOp.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("FACTURA").Value)).ToList()
     End Function
@@ -55,10 +63,7 @@ Public Class ReportesPruebas
 
     <Fact>
     Public Sub GraficarDibujaUnaSeriePorBusquedaGuardada()
-        Buscar(0, "CLIENTE", cliente)
-        Clic(mdi.btnGraficar)
-        Buscar(10, "CLIENTE", cliente)
-        Clic(mdi.btnGraficar)
+        Graficar(0, 10)
         Assert.Equal({"REPORTE CLIENTE - " & cliente & " - Enero", "REPORTE CLIENTE - " & cliente & " - Noviembre"},
                      frm.chrOp.Series.Select(Function(s) s.Name))
         Assert.Equal({2.0, 1.0}, frm.chrOp.Series.Select(Function(s) s.Points.Single().YValues(0)))
@@ -68,12 +73,12 @@ Public Class ReportesPruebas
 
     <Fact>
     Public Sub ImprimirEscribeElPdfConLasTablasYLaGrafica()
-        Buscar(0, "CLIENTE", cliente)
-        Clic(mdi.btnGraficar)
+        Graficar(0)
         Clic(mdi.btnImprimir)
         Dim pdf = Directory.GetFiles(Path.Combine(Datos, "TALVEBEX", "Reportes"), "reporte*.pdf").Max()
         Assert.Matches("reporte\d{8}_\d{6}\.pdf$", pdf)
-        ' iTextSharp.LGPLv2.Core closes not the file it wrote (its OutputStreamCounter keeps it): the finalizer does.
+        ' iTextSharp.LGPLv2.Core leaves the file it wrote open (its OutputStreamCounter never closes
+        ' the FileStream): only the finalizer closes it.
         GC.Collect()
         GC.WaitForPendingFinalizers()
         Dim lector As New PdfReader(pdf)
@@ -88,10 +93,7 @@ Public Class ReportesPruebas
 
     <Fact>
     Public Sub GenerarXlsEscribeUnaHojaPorTablaConLasFilasDeLaRejilla()
-        Buscar(0, "CLIENTE", cliente)
-        Clic(mdi.btnGraficar)
-        Buscar(10, "CLIENTE", cliente)
-        Clic(mdi.btnGraficar)
+        Graficar(0, 10)
         Dim hojas = {0, 1}.Select(Function(i) Path.Combine(Datos, "excel", "Reporte CLIENTE" & i & ".csv")).ToArray()
         Array.ForEach(hojas, AddressOf File.Delete)
         Clic(mdi.btnGenerarXls)
