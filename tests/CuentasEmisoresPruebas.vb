@@ -7,9 +7,11 @@ Public Class CuentasEmisoresPruebas
     Private Const Emisor As String = "PRUEBA8 EMISOR"
     Private Const Cliente As String = "PRUEBA8 CLIENTE"
 
-    Private Function NuevoCliente(mdi As frmMdi) As frmCuentas
+    ''' <summary>Nuevo, the fields, Guardar; antes runs once the form has listed the customers.</summary>
+    Private Function NuevoCliente(mdi As frmMdi, Optional antes As Action = Nothing) As frmCuentas
         Clic(mdi.btnReceptor)
         Dim f = MyProject.Forms.frmCuentas
+        If antes IsNot Nothing Then antes()
         f.btnNuevo.PerformClick()
         f.cboNombre.Text = Cliente
         f.txtRfc.Text = "XAXX010101000"
@@ -59,8 +61,8 @@ Public Class CuentasEmisoresPruebas
     <Fact>
     Public Sub UnNombreRepetidoSeRechaza()
         Dim mdi = IniciarSesion("admin", "admin")
-        Ejecutar("INSERT INTO CUENTAS (NOMBRE, RFC, EMISOR) VALUES (@p0, 'XAXX010101000', @p1)", Cliente, Emisor)
-        NuevoCliente(mdi)
+        ' Another terminal saves the same name after this form listed the customers.
+        NuevoCliente(mdi, Sub() Ejecutar("INSERT INTO CUENTAS (NOMBRE, RFC, EMISOR) VALUES (@p0, 'XAXX010101000', @p1)", Cliente, Emisor))
         Assert.Contains(Mensajes, Function(m) m.EndsWith("| Ya Existe el Registro"))
         Assert.Equal(1L, Consulta("SELECT COUNT(*) FROM CUENTAS WHERE NOMBRE = @p0", Cliente).Rows(0)(0))
     End Sub
