@@ -28,9 +28,9 @@ Public Class frmCatalogo
 
             connect.ConnectionString = strconexion
 
-            ' The duplicate check runs against CUENTAS by NOMBRE. Any matching row shows the
+            ' The duplicate check runs against CATALOGO by DESCRIPCION. Any matching row shows the
             ' "already exists" message, and only zero rows leads on to the insert prompt.
-            command.CommandText = "SELECT * FROM CUENTAS WHERE NOMBRE = @nombre;"
+            command.CommandText = "SELECT * FROM CATALOGO WHERE DESCRIPCION = @nombre;"
             command.Parameters.AddWithValue("@nombre", cboDescripcion.Text)
             connect.Open()
 
@@ -122,8 +122,8 @@ Public Class frmCatalogo
             ' Assigning DataSource selects the first item and raises SelectedIndexChanged, which
             ' reloads every field from that product. After any save or state change, the form
             ' therefore shows the first product in the list.
-            cboDescripcion.DataSource = ds.Tables(0)
             cboDescripcion.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString
+            cboDescripcion.DataSource = ds.Tables(0)
 
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
@@ -362,7 +362,7 @@ Public Class frmCatalogo
                 If ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim <> String.Empty Then
                     ' The stored path is opened only if the file exists on this machine. Otherwise
                     ' the picture box is cleared and the user is told.
-                    If IO.File.Exists(txtImagen.Text) Then ptrProducto.Image = Image.FromFile(txtImagen.Text) Else MsgBox("La Imagen no Se encuentra en el equipo", MsgBoxStyle.Information, "Archivo") : ptrProducto.Image = Nothing
+                    If IO.File.Exists(txtImagen.Text) Then ptrProducto.Image = Image.FromStream(IO.File.OpenRead(txtImagen.Text)) Else MsgBox("La Imagen no Se encuentra en el equipo", MsgBoxStyle.Information, "Archivo") : ptrProducto.Image = Nothing
                 Else
                     ptrProducto.Image = Nothing
                 End If
@@ -402,10 +402,11 @@ Public Class frmCatalogo
             Else
                 ' A file from elsewhere is copied into the catalogue folder, overwriting any file
                 ' there with the same name. The stored path then points at the copy.
+                IO.Directory.CreateDirectory(str.Trim & "\TALVEBEX\Catalogo")
                 IO.File.Copy(miImagen, str.Trim & "\" & "TALVEBEX\Catalogo\" & IO.Path.GetFileName(OpenFileDialog1.FileName), True)
                 txtImagen.Text = str.Trim & "\" & "TALVEBEX\Catalogo\" & IO.Path.GetFileName(OpenFileDialog1.FileName)
             End If
-            ptrProducto.Image = Image.FromFile(txtImagen.Text)
+            ptrProducto.Image = Image.FromStream(IO.File.OpenRead(txtImagen.Text))
         End If
     End Sub
 
