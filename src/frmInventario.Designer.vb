@@ -689,6 +689,7 @@ Partial Class frmInventario
         '
         'dgvMovimientos
         '
+        Me.dgvMovimientos.AllowUserToAddRows = False
         Me.dgvMovimientos.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)

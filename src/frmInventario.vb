@@ -137,15 +137,14 @@ Public Class frmInventario
 
                 txtMinimo.Text = ds.Tables("CATALOGO").Rows(0).Item("MIN").ToString.Trim
                 txtMaximo.Text = ds.Tables("CATALOGO").Rows(0).Item("MAX").ToString.Trim
-                ' This lookup leaves txtPrecioVenta as it was; only the combo lookups fill it from
-                ' PRECIOV, and GuardarMovimiento stores whatever the box holds.
                 txtPrecio.Text = ds.Tables("CATALOGO").Rows(0).Item("PRECIOU").ToString.Trim
+                txtPrecioVenta.Text = ds.Tables("CATALOGO").Rows(0).Item("PRECIOV").ToString.Trim
 
-                ' IMAGEN holds a file path. Here a missing file makes the Bitmap constructor throw
+                ' IMAGEN holds a file path. Here a missing file makes File.OpenRead throw
                 ' and ends in the error message, whereas the combo lookups check File.Exists
                 ' first.
                 If Not ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim = String.Empty Then
-                    ptrProducto.Image = New System.Drawing.Bitmap(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim)
+                    ptrProducto.Image = New System.Drawing.Bitmap(File.OpenRead(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim))
                 Else
                     ptrProducto.Image = Nothing
                 End If
@@ -192,9 +191,10 @@ Public Class frmInventario
                 txtMinimo.Text = ds.Tables("CATALOGO").Rows(0).Item("MIN").ToString.Trim
                 txtMaximo.Text = ds.Tables("CATALOGO").Rows(0).Item("MAX").ToString.Trim
                 txtPrecio.Text = ds.Tables("CATALOGO").Rows(0).Item("PRECIOU").ToString.Trim
+                txtPrecioVenta.Text = ds.Tables("CATALOGO").Rows(0).Item("PRECIOV").ToString.Trim
 
                 If Not ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim = String.Empty Then
-                    ptrProducto.Image = New System.Drawing.Bitmap(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim)
+                    ptrProducto.Image = New System.Drawing.Bitmap(File.OpenRead(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim))
                 Else
                     ptrProducto.Image = Nothing
                 End If
@@ -464,7 +464,7 @@ Public Class frmInventario
 
                 If Not ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim = String.Empty Then
                     If System.IO.File.Exists(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim) Then
-                        ptrProducto.Image = New System.Drawing.Bitmap(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim)
+                        ptrProducto.Image = New System.Drawing.Bitmap(File.OpenRead(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim))
                     Else
                         MsgBox("La Imagen no Se encuentra en el equipo", MsgBoxStyle.Information, "Archivo")
                         ptrProducto.Image = Nothing
@@ -518,7 +518,7 @@ Public Class frmInventario
 
                 If Not ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim = String.Empty Then
                     If System.IO.File.Exists(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim) Then
-                        ptrProducto.Image = New System.Drawing.Bitmap(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim)
+                        ptrProducto.Image = New System.Drawing.Bitmap(File.OpenRead(ds.Tables("CATALOGO").Rows(0).Item("IMAGEN").ToString.Trim))
                     Else
                         MsgBox("La Imagen no Se encuentra en el equipo", MsgBoxStyle.Information, "Archivo")
                         ptrProducto.Image = Nothing
@@ -713,10 +713,10 @@ Public Class frmInventario
 
             strSQL = "SELECT  * FROM MOV_ALMACEN WHERE FECHA Like CONCAT('%', @fecha, '%') ORDER BY ID DESC"
             da.SelectCommand = New MySqlCommand(strSQL, cnn)
-            ' The pattern is the unpadded month number, a slash and the year text. Marzo is index
-            ' 2, so it gives "3/" plus the year, which LIKE finds inside a stored "15/03/" date.
-            ' With no month chosen, SelectedIndex is -1 and the pattern begins "0/".
-            da.SelectCommand.Parameters.AddWithValue("@fecha", cboMes.SelectedIndex + 1 & "/" & cboAño.Text.Trim)
+            ' The pattern is the two-digit month number, a slash and the year text. Marzo is index
+            ' 2, so it gives "03/" plus the year, which LIKE finds inside a stored "15/03/" date.
+            ' With no month chosen, SelectedIndex is -1 and the pattern begins "00/".
+            da.SelectCommand.Parameters.AddWithValue("@fecha", Format(cboMes.SelectedIndex + 1, "00") & "/" & cboAño.Text.Trim)
             da.Fill(ds)
 
             'Ordenacion del datagrid por el valor de ID
@@ -747,15 +747,16 @@ Public Class frmInventario
         ' RowCount is used as a Boolean, so any non-zero count is True. dgvInventario disallows
         ' adding rows, so it counts data rows only.
         If dgvInventario.RowCount Then
-            ' There is one file per day, so printing twice on the same day overwrites it. The
-            ' folders under str must exist, or File.Create throws before the Try.
+            ' There is one file per day, so printing twice on the same day overwrites it.
             linea = str.Trim & "\TALVEBEX\Inventarios\Inventario" & Format(Today, "ddMMyyyy") & ".pdf"
+            Directory.CreateDirectory(str.Trim & "\TALVEBEX\Inventarios")
             ' If a viewer still holds the file open, File.Create throws an IOException here.
             Dim filestream As FileStream = File.Create(str.Trim & "\TALVEBEX\Inventarios\Inventario" & Format(Today, "ddMMyyyy") & ".pdf")
             filestream.Close()
 
             Try
-                dest = PdfWriter.GetInstance(doc, New FileStream(linea, FileMode.Create, FileAccess.Write, FileShare.None))
+                Dim salida As New FileStream(linea, FileMode.Create, FileAccess.Write, FileShare.None)
+                dest = PdfWriter.GetInstance(doc, salida)
 
                 Dim evento As itsEvents = New itsEvents
                 dest.PageEvent = evento
@@ -799,7 +800,7 @@ Public Class frmInventario
 
                 For Each fila As DataGridViewRow In dgvInventario.Rows
                     ' Skips rows whose first cell is empty, such as a blank new-entry row.
-                    If fila.Cells(0).Value <> Nothing Then
+                    If fila.Cells(0).Value IsNot Nothing Then
                         ' Text must be closed with EndText before NewPage, because iText rejects a
                         ' page whose begin/end text operators are unbalanced.
                         If x <= 50 Then
@@ -832,6 +833,8 @@ Public Class frmInventario
                 cb.EndText()
                 dest.Flush()
                 doc.Close()
+                ' iTextSharp.LGPLv2.Core closes not the stream it was given: it is closed here.
+                salida.Close()
             Catch de As Exception
                 ' Wraps the error in a new Exception that keeps only its message; doc.Close is not
                 ' reached on this path.
@@ -870,8 +873,8 @@ Public Class frmInventario
         Dim color As BaseColor = New BaseColor(0, 74, 127)
         Dim linea As String
 
-        ' Once bound, dgvMovimientos also counts its blank new-entry row, so this test can pass
-        ' for a month with no movements. The Cells(0) test in the loop skips that blank row.
+        ' RowCount is used as a Boolean; dgvMovimientos disallows adding rows, so it counts data
+        ' rows only.
         If dgvMovimientos.RowCount Then
             ' The file is named by the month and year texts, so regenerating the same month
             ' overwrites it.
@@ -891,11 +894,13 @@ Public Class frmInventario
             End Try
 
             ' Truncates the file, after which PdfWriter opens it again with FileMode.Create.
+            Directory.CreateDirectory(str.Trim & "\TALVEBEX\Inventarios")
             Dim filestream As FileStream = File.Create(str.Trim & "\TALVEBEX\Inventarios\Movimientos_Mes " & Me.cboMes.Text & "_Año " & Me.cboAño.Text & ".pdf")
             filestream.Close()
 
             Try
-                dest = PdfWriter.GetInstance(doc, New FileStream(linea, FileMode.Create, FileAccess.Write, FileShare.None))
+                Dim salida As New FileStream(linea, FileMode.Create, FileAccess.Write, FileShare.None)
+                dest = PdfWriter.GetInstance(doc, salida)
 
                 ' itsEventsMovimientos draws the title and logo at the start of every page,
                 ' including the pages started by NewPage.
@@ -1199,6 +1204,8 @@ Public Class frmInventario
                 cb.EndText()
                 dest.Flush()
                 doc.Close()
+                ' iTextSharp.LGPLv2.Core closes not the stream it was given: it is closed here.
+                salida.Close()
             Catch de As Exception
                 Throw New Exception("Error al generar archivo PDF (" & de.Message & ")")
             Finally
@@ -1258,8 +1265,7 @@ Public Class frmInventario
                 For Col As Integer = 0 To ColumnasTotal - 1
 
                     ' Excel cells are 1-based and row 1 holds the headers, so grid cell (0,0) goes
-                    ' to sheet cell (2,1). FilasTotal includes the blank new-entry row, which
-                    ' becomes the last, empty sheet row.
+                    ' to sheet cell (2,1).
                     oSheet.Cells(filas + 2, Col + 1) = ElGrid.Rows(filas).Cells(Col).Value
 
                 Next
