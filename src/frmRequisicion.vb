@@ -50,8 +50,8 @@ Public Class frmRequisicion
             strsql = "SELECT DISTINCT EMPRESA FROM EMISORES ORDER BY EMPRESA asc"
             da.SelectCommand = New MySqlCommand(strsql, conn)
             da.Fill(dst)
-            cboEmisor.DataSource = dst.Tables(0)
             cboEmisor.DisplayMember = dst.Tables(0).Columns(0).Caption.ToString
+            cboEmisor.DataSource = dst.Tables(0)
 
         Catch ex As Exception
             ''''''''''''''''''''' Mensaje en Caso de Error ''''''''''''''''''''''''''''''
@@ -116,9 +116,8 @@ Public Class frmRequisicion
                     ' Catch, and no row is added.
                     Dim maximo As Integer = CInt(dst.Tables("CATALOGO").Rows(0).Item("MAX").ToString.Trim) - CInt(dst.Tables("CATALOGO").Rows(0).Item("CANTIDAD").ToString.Trim)
                     ' Computed before the sign check, so it can be negative, but it is only used
-                    ' when maximo is positive. CInt rounds a fractional price to a whole number
-                    ' first; price 15 and 38 units give 570.
-                    Dim subtotal As New Decimal(CInt(dst.Tables("CATALOGO").Rows(0).Item("PRECIOU").ToString.Trim) * maximo)
+                    ' when maximo is positive; price 15 and 38 units give 570.
+                    Dim subtotal As New Decimal(CDec(dst.Tables("CATALOGO").Rows(0).Item("PRECIOU").ToString.Trim) * maximo)
                     ' At or over the maximum the product is still added, with quantity and total
                     ' 0, so the user can type a quantity by hand.
                     If maximo <= 0 Then
@@ -189,12 +188,14 @@ Public Class frmRequisicion
         If dgvRequisicion.RowCount <> 0 Then
             ''''''''''''' Definir ruta y datos del archivo PDF '''''''''''''''''''''''''''
             Dim ruta As String = str.Trim & "\TALVEBEX\Requisicion\RequisicionNum" & txtNoRequisicion.Text & ".pdf"
+            Directory.CreateDirectory(str.Trim & "\TALVEBEX\Requisicion")
             ''''''''''''' Crear archivo PDF '''''''''''''''''''''''''''
             archivoPDF = System.IO.File.Create(str.Trim & "\TALVEBEX\Requisicion\RequisicionNum" & txtNoRequisicion.Text & ".pdf")
             archivoPDF.Close()
             Try
                 ''''''''''''' Asociamos el archivo con el objeto Writter '''''''''''''''''''''
-                writer = PdfWriter.GetInstance(doc, New System.IO.FileStream(ruta, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None))
+                Dim salida As New System.IO.FileStream(ruta, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
+                writer = PdfWriter.GetInstance(doc, salida)
                 Dim events As New itsEvents
 
                 ' Must be set before Open so the first page also gets the header from OnStartPage.
@@ -282,6 +283,8 @@ Public Class frmRequisicion
                 cb.EndText()
                 writer.Flush()
                 doc.Close()
+                ' iTextSharp.LGPLv2.Core closes not the stream it was given: it is closed here.
+                salida.Close()
             Catch ex As Exception
                 ' The click handler does not catch this, so a failure here leaves the order number
                 ' unchanged and the form open.
@@ -336,7 +339,7 @@ Public Class frmRequisicion
     Private Sub dgvRequisicion_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgvRequisicion.CellEndEdit
         ' Recalculated after editing any cell, from quantity times price, for example 38 x 15 =
         ' 570. A non-numeric quantity or price throws here, with no Catch.
-        dgvRequisicion.CurrentRow.Cells(8).Value = CInt(dgvRequisicion.CurrentRow.Cells(3).Value.ToString) * CInt(dgvRequisicion.CurrentRow.Cells(7).Value.ToString)
+        dgvRequisicion.CurrentRow.Cells(8).Value = CDec(dgvRequisicion.CurrentRow.Cells(3).Value.ToString) * CDec(dgvRequisicion.CurrentRow.Cells(7).Value.ToString)
         sumar_conceptos()
     End Sub
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
