@@ -64,9 +64,9 @@ Public Class frmPuntoVenta
             Dim sql As String = "SELECT DISTINCT EMPRESA FROM EMISORES ORDER BY EMPRESA asc"
             adapter.SelectCommand = New MySqlCommand(sql, conn)
             adapter.Fill(ds)
-            cboEmisor.DataSource = ds.Tables(0)
             ' Shows the EMPRESA column as the item text; DISTINCT lists each company once.
             cboEmisor.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+            cboEmisor.DataSource = ds.Tables(0)
 
         Catch ex As Exception
             MsgBox("Error" & ex.Message, vbCritical, "Error")
@@ -389,8 +389,8 @@ vsalir:
             ' earlier note.
             strPath = str.Trim + "\TALVEBEX\Requisicion\NotaNum" + txtNoFolio.Text + ".pdf"
             ' Creates or empties the file, then closes it before PdfWriter opens it with
-            ' FileShare.None. This runs outside the Try, so a missing folder raises the raw IO
-            ' exception.
+            ' FileShare.None.
+            Directory.CreateDirectory(str.Trim + "\TALVEBEX\Requisicion")
             Dim fs As System.IO.FileStream = File.Create(str.Trim + "\TALVEBEX\Requisicion\NotaNum" + txtNoFolio.Text + ".pdf")
             fs.Close()
 
@@ -405,7 +405,8 @@ vsalir:
 
             Try
 
-                writer = PdfWriter.GetInstance(document, New FileStream(strPath, FileMode.Create, FileAccess.Write, FileShare.None))
+                Dim salida As New FileStream(strPath, FileMode.Create, FileAccess.Write, FileShare.None)
+                writer = PdfWriter.GetInstance(document, salida)
                 Dim itsEvents As New itsEvents()
                 writer.PageEvent = itsEvents
                 document.Open()
@@ -550,6 +551,8 @@ vsalir:
                 cb.EndText()
                 writer.Flush()
                 document.Close()
+                ' iTextSharp.LGPLv2.Core closes not the stream it was given: it is closed here.
+                salida.Close()
             Catch ex As Exception
                 ' Wraps the failure and rethrows it, so Process.Start is skipped and the caller
                 ' stops.
