@@ -54,9 +54,14 @@ Public Class ProductosPruebas
         combo.SelectedIndex = combo.FindStringExact(texto)
     End Sub
 
-    ''' <summary>A key pressed in a control (Enter ends a scan).</summary>
-    Private Shared Sub Tecla(control As Control, tecla As Keys)
-        control.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {New KeyEventArgs(tecla)})
+    ''' <summary>Raises a control's event as the user's act does, through its On... method.</summary>
+    Private Shared Sub Lanzar(control As Control, metodo As String, e As EventArgs)
+        control.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>Enter pressed in a box, as a scanner ends a code.</summary>
+    Private Shared Sub Enter(caja As TextBox)
+        Lanzar(caja, "OnKeyDown", New KeyEventArgs(Keys.Enter))
     End Sub
 
     ''' <summary>The content streams of every page of a PDF, where its text shows as (text) Tj.</summary>
@@ -204,7 +209,7 @@ Public Class ProductosPruebas
         Clic(mdi.btnInventario)
         Dim f = MyProject.Forms.frmInventario
         f.txtCode_Barras.Text = Barras("I")
-        Tecla(f.txtCode_Barras, Keys.Enter)
+        Enter(f.txtCode_Barras)
         Assert.Equal("5", f.txtCantidad.Text)
         Assert.NotNull(f.ptrProducto.Image)
 
@@ -221,7 +226,7 @@ Public Class ProductosPruebas
                      mov.Rows(0).ItemArray.Skip(1).Take(10).Select(Function(v) v.ToString()).ToArray())
 
         f.txtCodigo.Text = "I" & marca
-        Tecla(f.txtCodigo, Keys.Enter)
+        Enter(f.txtCodigo)
         f.cboTipoMovimiento.Text = "SALIDA"
         f.txtPiezas.Text = "9"
         f.btnEntrada.PerformClick()
@@ -242,7 +247,7 @@ Public Class ProductosPruebas
         f.btnGenerar.PerformClick()
         Dim i = f.dgvInventario.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(6).Value.ToString() = Barras("T")).Index
         f.dgvInventario.CurrentCell = f.dgvInventario.Rows(i).Cells(0)
-        f.dgvInventario.GetType().GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgvInventario, {New DataGridViewCellEventArgs(0, i)})
+        Lanzar(f.dgvInventario, "OnCellClick", New DataGridViewCellEventArgs(0, i))
         Assert.Equal("T" & marca, f.txtCodigo.Text)
 
         f.btnImprimir.PerformClick()
@@ -308,7 +313,7 @@ Public Class ProductosPruebas
 
         f.dgvRequisicion.CurrentCell = filas(0).Cells(3)
         filas(0).Cells(3).Value = "2"
-        f.dgvRequisicion.GetType().GetMethod("OnCellEndEdit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgvRequisicion, {New DataGridViewCellEventArgs(3, 0)})
+        Lanzar(f.dgvRequisicion, "OnCellEndEdit", New DataGridViewCellEventArgs(3, 0))
         Assert.Equal(81.5D, CDec(f.txtTotal.Text))
         f.txtDepartamento.Text = "ALMACEN"
         f.btnGenerar.PerformClick()
@@ -330,9 +335,9 @@ Public Class ProductosPruebas
         Dim f = MyProject.Forms.frmPuntoVenta
         Dim folio = f.txtNoFolio.Text
         Elegir(f.cboEmisor, empresa)
-        For Each v In {1, 2}
+        For i = 1 To 2
             f.txtCode_Barras.Text = Barras("V")
-            Tecla(f.txtCode_Barras, Keys.Enter)
+            Enter(f.txtCode_Barras)
         Next
         Elegir(f.cboDescripcion, w)
         f.btnAgregar.PerformClick()
