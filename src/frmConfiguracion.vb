@@ -3,21 +3,21 @@ Public Class frmConfiguracion
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
 
         ' Only the IP is trimmed. IP "srv", database "fact", user "admin" and password "x" give
-        ' "server=srv;database=fact;User ID=admin;Password=x;Integrated Security=True". A value
-        ' containing ";" splits into extra keys.
-        CambiarCadenaConexion("ConexionMysql", "server=" & txtIp.Text.Trim & ";database=" & txtNomBd.Text & ";User ID=" & txtUsuario.Text & ";Password=" & txtContraseña.Text & ";" & "Integrated Security=True")
-        MessageBox.Show(ConfigurationManager.ConnectionStrings("ConexionMysql").ConnectionString, "Configuracion Guardada")
+        ' "server=srv;database=fact;User ID=admin;Password=x;". A value containing ";" splits into
+        ' extra keys.
+        CambiarCadenaConexion("ConexionMysql", "server=" & txtIp.Text.Trim & ";database=" & txtNomBd.Text & ";User ID=" & txtUsuario.Text & ";Password=" & txtContraseña.Text & ";")
+        MessageBox.Show(ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("ConexionMysql").ConnectionString, "Configuracion Guardada")
 
         CambiarEstadoActivado("activado", "1")
         ' If neither box is checked, the stored credential and its type stay unchanged. Type "0"
         ' marks the test credential and "1" production.
         If chkPrueba.Checked = True Then
             CambiarCredencial("credencial", txtCredencialPrueba.Text.Trim)
-            CambiarTipoCredencial("TipoCredencial", "0")
+            CambiarTipoCredencial("tipoCredencial", "0")
         Else
             If chkProduccion.Checked = True Then
                 CambiarCredencial("credencial", txtCredencialProduccion.Text.Trim)
-                CambiarTipoCredencial("TipoCredencial", "1")
+                CambiarTipoCredencial("tipoCredencial", "1")
             End If
         End If
     End Sub
@@ -30,8 +30,8 @@ Public Class frmConfiguracion
         ' returns Nothing and this assignment throws.
         config.ConnectionStrings.ConnectionStrings(setName).ConnectionString = cnString
         config.Save(System.Configuration.ConfigurationSaveMode.Modified)
-        ' Without the refresh, ConfigurationManager keeps the cached section, and the message box
-        ' would show the old string.
+        ' Mono's RefreshSection leaves ConfigurationManager's cached section as it was, so what was
+        ' saved is read back from the file itself.
         ConfigurationManager.RefreshSection("connectionStrings")
     End Sub
     Private Sub frmConfiguracion_Closed(sender As Object, e As EventArgs) Handles Me.Closed
@@ -40,7 +40,7 @@ Public Class frmConfiguracion
 
     Private Sub frmConfiguracion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim conexion As String
-        conexion = ConfigurationManager.ConnectionStrings("ConexionMysql").ConnectionString
+        conexion = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("ConexionMysql").ConnectionString
         txtConexion.Text = conexion
     End Sub
     Private Sub CambiarEstadoActivado(setActivado As String, estado As String)

@@ -138,7 +138,9 @@ Public Class loginFacturacion
         If ConfigurationManager.AppSettings("activado").ToString = "0" Then
             frmBienvenida.ShowDialog()
         End If
-        strconexion = ConfigurationManager.ConnectionStrings("conexionMysql").ConnectionString
+        ' Read from the file: on Mono, ConfigurationManager keeps the string read at start, not one
+        ' saved since by frmConfiguracion.
+        strconexion = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("conexionMysql").ConnectionString
         If UsernameTextBox.Text = "" Then
             UsernameTextBox.Focus()
         Else
