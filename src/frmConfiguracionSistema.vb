@@ -4,7 +4,7 @@ Public Class frmConfiguracionSistema
 
     Private Sub frmConfiguracionSistema_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargarConfiguracion()
-        bolAnimacion = ConfigurationManager.AppSettings("animacion").ToString
+        bolAnimacion = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).AppSettings.Settings("animacion").Value
         If bolAnimacion = True Then
             btnAnimacion.Text = "ANIMACION (ON)"
         ElseIf bolAnimacion = False Then
@@ -12,7 +12,7 @@ Public Class frmConfiguracionSistema
         End If
     End Sub
     Sub cargarConfiguracion()
-        txtFaltaTimbres.Text = ConfigurationManager.AppSettings("avisoTimbres").ToString
+        txtFaltaTimbres.Text = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).AppSettings.Settings("avisoTimbres").Value
     End Sub
 
 
@@ -20,8 +20,9 @@ Public Class frmConfiguracionSistema
 
         CambiarClave("avisoTimbres", txtFaltaTimbres.Text)
         CambiarClave("configuracionEstado", 1)
-        ' Read back after the refresh, so this holds the text just saved.
-        contAvisoTimbres = ConfigurationManager.AppSettings("avisoTimbres").ToString
+        ' Read back from the file, so this holds the text just saved (Mono's RefreshSection leaves
+        ' ConfigurationManager.AppSettings as it was read at start).
+        contAvisoTimbres = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).AppSettings.Settings("avisoTimbres").Value
         MsgBox("Tu Configuracion fue Guardada", vbInformation, "Configuracion")
 
     End Sub
@@ -33,8 +34,7 @@ Public Class frmConfiguracionSistema
         objConfig.AppSettings.Settings(setName).Value = usuario
 
         objConfig.Save(ConfigurationSaveMode.Modified)
-        ' Drops the cached appSettings so later AppSettings reads return the value just saved, not
-        ' the one loaded at startup.
+        ' Drops the cached appSettings on .NET; Mono keeps it, so this form reads the file itself.
         ConfigurationManager.RefreshSection("appSettings")
 
     End Sub
@@ -42,7 +42,7 @@ Public Class frmConfiguracionSistema
     Private Sub btnAnimacion_Click(sender As Object, e As EventArgs) Handles btnAnimacion.Click
         ' Toggles from the saved value. CambiarClave stores the Boolean as the text "True" or
         ' "False".
-        bolAnimacion = ConfigurationManager.AppSettings("animacion").ToString
+        bolAnimacion = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).AppSettings.Settings("animacion").Value
         Dim variable As Integer
         If bolAnimacion = True Then
             variable = MsgBox("Deceas desactivar la animacion?", MsgBoxStyle.YesNo, "Animacion")

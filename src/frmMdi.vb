@@ -441,7 +441,7 @@ Public Class frmMdi
     Private Sub btnAnimacion_Click(sender As Object, e As EventArgs) Handles btnAnimacion.Click
         ' The setting is read again from the config file, so the button reflects what CambiarClave
         ' last saved.
-        bolAnimacion = ConfigurationManager.AppSettings("animacion").ToString
+        bolAnimacion = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).AppSettings.Settings("animacion").Value
 
 
         If bolAnimacion Then
