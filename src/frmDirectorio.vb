@@ -63,8 +63,9 @@ Public Class frmDirectorio
         btnGuardar.Enabled = False
 
         ' Binding cboNombre above can fire its own SelectedIndexChanged and fill the fields, so
-        ' they are cleared afterwards and the form starts blank for the chosen client.
-        cboNombre.Text = String.Empty
+        ' they are cleared afterwards and the form starts blank for the chosen client. The selection
+        ' goes too: on Mono, picking the item still selected leaves the text blank.
+        cboNombre.SelectedIndex = -1
         txtId.Text = String.Empty
         txtTelefono.Text = String.Empty
         txtCorreo.Text = String.Empty

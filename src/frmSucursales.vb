@@ -4,10 +4,10 @@ Imports MySql.Data.MySqlClient
 Public Class frmSucursales
 
     Private Sub frmSucursales_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Loading branches first fills the detail fields through the selection handler. The emisor
-        ' list is then bound afterwards.
-        cargar_sucursales()
+        ' The emisor list is bound first, so that loading the branches, which fills the detail
+        ' fields through the selection handler, shows the first branch's own emisor.
         cargar_emisores()
+        cargar_sucursales()
     End Sub
 
     ''' <summary>
@@ -69,11 +69,11 @@ Public Class frmSucursales
 
             NAdaptador.SelectCommand = New MySqlCommand(sqladapter, NConexion)
             NAdaptador.Fill(Nds)
+            ' Caption defaults to the column name, so this shows the NOMBRE column.
+            cboNombre.DisplayMember = Nds.Tables(0).Columns(0).Caption.ToString
             ' Setting DataSource selects the first item when rows exist. That fires
             ' cboNombre_SelectedIndexChanged, so the fields show that branch after every reload.
             cboNombre.DataSource = Nds.Tables(0)
-            ' Caption defaults to the column name, so this shows the NOMBRE column.
-            cboNombre.DisplayMember = Nds.Tables(0).Columns(0).Caption.ToString
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
         Finally

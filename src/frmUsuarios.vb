@@ -20,8 +20,8 @@ Public Class frmUsuarios
 
             da.SelectCommand = New MySqlCommand(sql, cnn)
             da.Fill(ds)
-            cboUsuario.DataSource = (ds.Tables(0))
             cboUsuario.DisplayMember = (ds.Tables(0).Columns(0).Caption.ToString)
+            cboUsuario.DataSource = (ds.Tables(0))
 
         Catch ex As Exception
             MsgBox("Error: " & ex.Message, vbCritical, "Error")
