@@ -187,10 +187,11 @@ Public Class ProductosPruebas
 
     <Fact>
     Public Sub CatalogoRechazaUnaDescripcionRepetida()
-        Dim descripcion = Producto("D", 0, 0, 10, "1", "2")
         Dim mdi = IniciarSesion("admin", "admin")
         Clic(mdi.btnCatalogo)
         Dim f = MyProject.Forms.frmCatalogo
+        ' Another terminal saves the same description after this form listed the products.
+        Dim descripcion = Producto("D", 0, 0, 10, "1", "2")
         f.btnNuevo.PerformClick()
         f.cboDescripcion.Text = descripcion
         f.txtCodigo.Text = "E" & marca
