@@ -207,8 +207,9 @@ Public Class frmAddenda
     Sub Control_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         ctrl = CType(sender, Control)
 
-        ' Field 6 is the receipt number, stored per item in arrayRecepcion instead of arrayDatos.
-        If CDbl(ctrl.Name.ToString) <> 6 Then
+        ' For PelbeTra, field 6 is the receipt number, stored per item in arrayRecepcion instead of
+        ' arrayDatos; for QuariVo it is the amount.
+        If CDbl(ctrl.Name.ToString) <> 6 Or cboCliente.SelectedIndex = 0 Then
             arrayDatos(CInt(ctrl.Name.ToString)) = ctrl.Text
         ElseIf CDbl(ctrl.Name.ToString) = 6 Then
             If itemCboBox <> "" Then

@@ -64,7 +64,7 @@ Partial Public Class frmFacturacion
                 ' warning therefore shows only when VIGENCIA is in the current month, so a date
                 ' early next month gives no warning.
                 If DateDiff("m", vigenca, hoy) = 0 And DateDiff("yyyy", vigenca, hoy) = 0 Then
-                    MsgBox(DateDiff("d", vigenca, hoy) & " Dias para que caduque tu certificado (.cer)", MsgBoxStyle.Information, "vencimiento")
+                    MsgBox(DateDiff("d", hoy, vigenca) & " Dias para que caduque tu certificado (.cer)", MsgBoxStyle.Information, "vencimiento")
                 End If
                 timbresAsignados = ds.Tables("EMISORES").Rows(0)("TIMBRES_ASIGNADOS").ToString().Trim
             End If
@@ -231,16 +231,16 @@ Partial Public Class frmFacturacion
         txtDescuentos.Text = sTotal * (dcto / 100)
     End Sub
     ''' <summary>
-    ''' Subtotal is the sum of cell 8 of every concept row. Clearing taxes afterwards leaves them at
-    ''' zero until a rate box changes.
+    ''' Subtotal is the sum of cell 4 of every concept row. Resetting taxes to "0" afterwards
+    ''' recomputes them, as adding a concept does.
     ''' </summary>
     Public Sub eliminarConcepto()
         Dim importeTotal As Decimal
         For Each fil As DataGridViewRow In dgvConceptos.Rows
-            importeTotal += fil.Cells(8).Value
+            importeTotal += fil.Cells(4).Value
         Next fil
         txtSubTotal.Text = importeTotal
-        txtImpuestos.Text = ""
+        txtImpuestos.Text = "0"
     End Sub
     Private Sub dgvConceptos_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles dgvConceptos.RowsRemoved
         eliminarConcepto()
@@ -296,6 +296,7 @@ Partial Public Class frmFacturacion
         arrayDatosComplemento = New String(12, 12) {}
         pnlControles.Controls.Clear()
         dgvComplementos.Columns.Clear()
+        contComplementos = 1
         ' Only index 22 builds controls and grid columns. Any other index leaves the panel and
         ' grid empty.
         If cboTipoComplemento.SelectedIndex = 22 Then

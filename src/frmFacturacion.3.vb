@@ -179,8 +179,8 @@ Partial Public Class frmFacturacion
 
         Dim dblDescuentos As Decimal
         dblDescuentos = 0
-        If txtDescuentos.Text <> "" Then
-            dblDescuentos = txtDescuentos.Text
+        If txtDescuento.Text <> "" Then
+            dblDescuentos = txtDescuento.Text
         End If
 
         Dim dblImpuestos As Decimal

@@ -495,8 +495,8 @@ Partial Public Class frmFacturacion
             cnn.Open()
             da.SelectCommand = New MySqlCommand("SELECT DISTINCT EMPRESA FROM EMISORES ORDER BY EMPRESA asc", cnn)
             da.Fill(ds)
-            cboNombre.DataSource = ds.Tables(0)
             cboNombre.DisplayMember = ds.Tables(0).Columns(0).Caption.ToString()
+            cboNombre.DataSource = ds.Tables(0)
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
         Finally

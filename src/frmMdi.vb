@@ -554,6 +554,7 @@ Public Class frmMdi
 
     Private Sub btnFacturarNota_Click(sender As Object, e As EventArgs) Handles btnFacturarNota.Click
         frmFacturacion.MdiParent = Me
+        frmFacturacion.cboTipoComprobante.SelectedIndex = 1
         frmFacturacion.Show()
         ' The note dialog is modal, so the invoice form switches to tab 2 only after the dialog
         ' closes.

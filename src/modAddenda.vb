@@ -198,10 +198,10 @@ Module modAddenda
         Posicion -= 1
 
         'nodo AddendaComprobante
-        xmlDocumento.DocumentElement.LastChild.RemoveAll()
 
         Dim texto As String = Archivo(Posicion)
-        Dim nodo_addenda As XmlElement = xmlDocumento.CreateElement("cfdi:Addenda")
+        Dim nodo_addenda As XmlElement = xmlDocumento.CreateElement("cfdi:Addenda", xmlDocumento.DocumentElement.NamespaceURI)
+        xmlDocumento.DocumentElement.AppendChild(nodo_addenda)
         nodo_addenda.LocalName.Remove(1, 3)
 
         Dim requestcfd As XmlElement = xmlDocumento.CreateElement("RequestCFD")
@@ -263,9 +263,9 @@ Module modAddenda
         Posicion -= 1
 
         'nodo AddendaComprobante
-        xmlDocumento.DocumentElement.LastChild.RemoveAll()
         Dim texto As String = Archivo(Posicion)
-        Dim nodo_addenda As XmlElement = xmlDocumento.CreateElement("cfdi:Addenda")
+        Dim nodo_addenda As XmlElement = xmlDocumento.CreateElement("cfdi:Addenda", xmlDocumento.DocumentElement.NamespaceURI)
+        xmlDocumento.DocumentElement.AppendChild(nodo_addenda)
         nodo_addenda.LocalName.Remove(1, 3)
 
         'Nodo RequestCFD

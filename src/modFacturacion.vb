@@ -341,7 +341,7 @@ Module modFacturacion
             cmddatos.Parameters.AddWithValue("@ieps", CStr(vIEPS))
             cmddatos.Parameters.AddWithValue("@ivaret", CStr(vIVARetenido))
             cmddatos.Parameters.AddWithValue("@isrret", CStr(vISRRetenido))
-            cmddatos.Parameters.AddWithValue("@total", (((vSubTotal - (vSubTotal * (vDescuento / 100)) + vIVA) - vIEPS).ToString("C")))
+            cmddatos.Parameters.AddWithValue("@total", (((vSubTotal - (vSubTotal * (vDescuento / 100)) + vIVA) + vIEPS - vIVARetenido - vISRRetenido).ToString("C")))
             cmddatos.Parameters.AddWithValue("@moneda", frmFacturacion.cboMoneda.Text)
             cmddatos.Parameters.AddWithValue("@tipocambio", frmFacturacion.cboTipoCambio.Text)
             cmddatos.Parameters.AddWithValue("@diascredito", frmFacturacion.txtDiasCredito.Text)
@@ -849,9 +849,9 @@ Module modFacturacion
             comprobante1.metodoDePago = Mid(vMetodoPago, 1, 2)
             comprobante1.subTotal = vSubTotal
             comprobante1.total = vTotal
-            ' Only the exact text "0" turns the discount off. Payroll always drops it and sets
+            ' A zero amount ("0", "0.0") turns the discount off. Payroll always drops it and sets
             ' vDescuentos back to "0" for the PDF.
-            If vDescuentos <> "0" And bolNomina = False Then
+            If Val(vDescuentos) <> 0 And bolNomina = False Then
                 comprobante1.descuentoSpecified = True
                 comprobante1.descuento = CDec(vDescuentos)
                 comprobante1.motivoDescuento = vMotivoDescuento
@@ -958,7 +958,7 @@ Module modFacturacion
                     ' noIdentificacion counts filled rows only (1, 2, 3 …), so skipped rows leave
                     ' no gaps.
                     conceptos(noIdentificador - 1).noIdentificacion = noIdentificador
-                    conceptos(noIdentificador - 1).descripcion = Row.Cells(2).Value.ToString.Replace("&", "&amp;").Replace("Chr(34)", "&quot;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("'", "&apos;")
+                    conceptos(noIdentificador - 1).descripcion = Row.Cells(2).Value.ToString
                     conceptos(noIdentificador - 1).valorUnitario = CDec(Row.Cells(3).Value.ToString)
                     conceptos(noIdentificador - 1).importe = CDec(Row.Cells(0).Value.ToString) * Row.Cells(3).Value.ToString
                     ' This local subTotal, the sum of cantidad × valorUnitario, is the base for
@@ -981,6 +981,8 @@ Module modFacturacion
             ' retenidos(0) is IVA and retenidos(1) is ISR.
             impuestos = New ComprobanteImpuestos()
             comprobante1.Impuestos = impuestos
+            ' A tax that does not apply is 0 here, not the amount of the previous comprobante.
+            vIVA = 0 : vIEPS = 0 : vIVARetenido = 0 : vISRRetenido = 0
             If bolIva = True And bolNomina = False Then
                 traslados(0) = New ComprobanteImpuestosTraslado()
                 ' vDescuento is a percentage taken off the base. Example: subTotal 1000,
@@ -1090,7 +1092,8 @@ Module modFacturacion
         Dim arr(20) As String
 
         Try
-            writer = PdfWriter.GetInstance(documento, New FileStream(vArchivoXml.Replace(".xml", ".pdf"), FileMode.Create, FileAccess.Write, FileShare.None))
+            Dim flujo As New FileStream(vArchivoXml.Replace(".xml", ".pdf"), FileMode.Create, FileAccess.Write, FileShare.None)
+            writer = PdfWriter.GetInstance(documento, flujo)
             ' itsEvents writes the footer at every page end, including the last page at
             ' documento.Close.
             Dim eventos As New itsEvents()
@@ -1436,13 +1439,13 @@ Module modFacturacion
 
                 cb.ShowTextAligned(0, vSubTotal.ToString("C"), 480, PosY - 12, 0)
                 cb.ShowTextAligned(0, vDescuentos, 480, PosY - 22, 0)
-                cb.ShowTextAligned(0, (vSubTotal - vDescuento).ToString("C"), 480, PosY - 32, 0)
+                cb.ShowTextAligned(0, (vSubTotal - vDescuentos).ToString("C"), 480, PosY - 32, 0)
                 cb.ShowTextAligned(0, vIVA.ToString("C"), 480, PosY - 42, 0)
                 cb.ShowTextAligned(0, vIEPS.ToString("C"), 480, PosY - 52, 0)
                 cb.ShowTextAligned(0, vIVARetenido.ToString("C"), 480, PosY - 62, 0)
                 cb.ShowTextAligned(0, vISRRetenido.ToString("C"), 480, PosY - 72, 0)
 
-                cb.ShowTextAligned(0, ((vSubTotal - vDescuento) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 82, 0)
+                cb.ShowTextAligned(0, ((vSubTotal - vDescuentos) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 82, 0)
 
                 cb.SetFontAndSize(bf, 10)
                 cb.ShowTextAligned(2, "Subtotal:", 460, PosY - 12, 0)
@@ -1512,13 +1515,13 @@ Module modFacturacion
 
                 cb.ShowTextAligned(0, vSubTotal.ToString("C"), 480, PosY - 22, 0)
                 cb.ShowTextAligned(0, vDescuentos, 480, PosY - 32, 0)
-                cb.ShowTextAligned(0, (vSubTotal - vDescuento).ToString("C"), 480, PosY - 42, 0)
+                cb.ShowTextAligned(0, (vSubTotal - vDescuentos).ToString("C"), 480, PosY - 42, 0)
                 cb.ShowTextAligned(0, vIVA.ToString("C"), 480, PosY - 52, 0)
                 cb.ShowTextAligned(0, vIEPS.ToString("C"), 480, PosY - 62, 0)
                 cb.ShowTextAligned(0, vIVARetenido.ToString("C"), 480, PosY - 72, 0)
                 cb.ShowTextAligned(0, vISRRetenido.ToString("C"), 480, PosY - 82, 0)
 
-                cb.ShowTextAligned(0, ((vSubTotal - vDescuento) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 92, 0)
+                cb.ShowTextAligned(0, ((vSubTotal - vDescuentos) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 92, 0)
 
                 cb.SetFontAndSize(bf, 10)
                 cb.ShowTextAligned(2, "Subtotal:", 460, PosY - 22, 0)
@@ -1719,6 +1722,7 @@ Module modFacturacion
             cb.EndText()
             writer.Flush()
             documento.Close()
+            flujo.Close()
             strProceso = "PDF Generado Correctamente"
             agregar_proceso()
         Catch ex As Exception
@@ -1760,7 +1764,8 @@ Module modFacturacion
         Dim arr(20) As String
 
         Try
-            writer = PdfWriter.GetInstance(documento, New FileStream(vArchivoXml.Replace(".xml", "VistaPrevia.pdf"), FileMode.Create, FileAccess.Write, FileShare.None))
+            Dim flujo As New FileStream(vArchivoXml.Replace(".xml", "VistaPrevia.pdf"), FileMode.Create, FileAccess.Write, FileShare.None)
+            writer = PdfWriter.GetInstance(documento, flujo)
             Dim eventos As New itsEvents()
             writer.PageEvent = eventos
             documento.Open()
@@ -2050,13 +2055,13 @@ Module modFacturacion
 
                 cb.ShowTextAligned(0, vSubTotal.ToString("C"), 480, PosY - 12, 0)
                 cb.ShowTextAligned(0, frmFacturacion.txtDescuentos.Text, 480, PosY - 22, 0)
-                cb.ShowTextAligned(0, (vSubTotal - vDescuento).ToString("C"), 480, PosY - 32, 0)
+                cb.ShowTextAligned(0, (vSubTotal - vDescuentos).ToString("C"), 480, PosY - 32, 0)
                 cb.ShowTextAligned(0, vIVA.ToString("C"), 480, PosY - 42, 0)
                 cb.ShowTextAligned(0, vIEPS.ToString("C"), 480, PosY - 52, 0)
                 cb.ShowTextAligned(0, vIVARetenido.ToString("C"), 480, PosY - 62, 0)
                 cb.ShowTextAligned(0, vISRRetenido.ToString("C"), 480, PosY - 72, 0)
 
-                cb.ShowTextAligned(0, ((vSubTotal - vDescuento) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 82, 0)
+                cb.ShowTextAligned(0, ((vSubTotal - vDescuentos) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 82, 0)
 
                 cb.SetFontAndSize(bf, 10)
                 cb.ShowTextAligned(2, "Subtotal:", 460, PosY - 12, 0)
@@ -2126,13 +2131,13 @@ Module modFacturacion
 
                 cb.ShowTextAligned(0, vSubTotal.ToString("C"), 480, PosY - 22, 0)
                 cb.ShowTextAligned(0, frmFacturacion.txtDescuentos.Text, 480, PosY - 32, 0)
-                cb.ShowTextAligned(0, (vSubTotal - vDescuento).ToString("C"), 480, PosY - 42, 0)
+                cb.ShowTextAligned(0, (vSubTotal - vDescuentos).ToString("C"), 480, PosY - 42, 0)
                 cb.ShowTextAligned(0, vIVA.ToString("C"), 480, PosY - 52, 0)
                 cb.ShowTextAligned(0, vIEPS.ToString("C"), 480, PosY - 62, 0)
                 cb.ShowTextAligned(0, vIVARetenido.ToString("C"), 480, PosY - 72, 0)
                 cb.ShowTextAligned(0, vISRRetenido.ToString("C"), 480, PosY - 82, 0)
 
-                cb.ShowTextAligned(0, ((vSubTotal - vDescuento) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 92, 0)
+                cb.ShowTextAligned(0, ((vSubTotal - vDescuentos) + vIVA + vIEPS - vIVARetenido - vISRRetenido).ToString("C"), 480, PosY - 92, 0)
 
                 cb.SetFontAndSize(bf, 10)
                 cb.ShowTextAligned(2, "Subtotal:", 460, PosY - 22, 0)
@@ -2253,6 +2258,7 @@ Module modFacturacion
             cb.EndText()
             writer.Flush()
             documento.Close()
+            flujo.Close()
         Catch ex As Exception
             'Obtenemos un posible error en la creación del documento.
             'envio el error "hacia arriba" así el evento que llamó al sub
