@@ -305,7 +305,8 @@ Public Class frmGraficador
         fs.Close()
 
         Try
-            writer = PdfWriter.GetInstance(documentoPDF, New FileStream(archivoPDF, FileMode.Create, FileAccess.Write, FileShare.None))
+            Dim flujo As New FileStream(archivoPDF, FileMode.Create, FileAccess.Write, FileShare.None)
+            writer = PdfWriter.GetInstance(documentoPDF, flujo)
             Dim events As New itsEvents()
             writer.PageEvent = events
             documentoPDF.Open()
@@ -385,6 +386,7 @@ Public Class frmGraficador
 
             writer.Flush()
             documentoPDF.Close()
+            flujo.Close()
         Catch ex As Exception
             ' Callers get a new Exception that carries only the message text. Process.Start is
             ' skipped in that case.

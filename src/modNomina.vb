@@ -183,8 +183,9 @@ Module modNomina
         Dim RGB1 As New iTextSharp.text.BaseColor(0, 74, 127)
         Try
             vNombreArchivo = vArchivoXml.Replace(".xml", ".pdf")
-            ' FileShare.None keeps the file locked until DOC.Close releases the stream.
-            wri = PdfWriter.GetInstance(DOC, New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
+            ' FileShare.None keeps the file locked until the stream is closed after DOC.Close.
+            Dim flujo As New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            wri = PdfWriter.GetInstance(DOC, flujo) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
             objEvent = New itsEventsNomina
             ' The footer is added by the page event, not by this method.
             wri.PageEvent = objEvent
@@ -911,6 +912,7 @@ Module modNomina
             cb.EndText()
             wri.Flush()
             DOC.Close() 'Cerramos el documento
+            flujo.Close()
             strProceso = "PDF Generado Correctamente"
             agregar_proceso()
         Catch ex As Exception
@@ -955,7 +957,8 @@ Module modNomina
         Dim RGB1 As New iTextSharp.text.BaseColor(0, 74, 127)
         Try
             vNombreArchivo = vArchivoXml.Replace(".xml", "VistaPrevia.pdf")
-            wri = PdfWriter.GetInstance(DOC, New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
+            Dim flujo As New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            wri = PdfWriter.GetInstance(DOC, flujo) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
             objEvent = New itsEventsNomina
             wri.PageEvent = objEvent
             DOC.Open() 'Se abre el documento
@@ -1503,6 +1506,7 @@ Module modNomina
             cb.EndText()
             wri.Flush()
             DOC.Close() 'Cerramos el documento
+            flujo.Close()
         Catch ex As Exception
             Throw New Exception("Error al generar archivo PDF (" & ex.Message & ")")
         Finally

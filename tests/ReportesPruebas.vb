@@ -77,10 +77,6 @@ Public Class ReportesPruebas
         Clic(mdi.btnImprimir)
         Dim pdf = Directory.GetFiles(Path.Combine(Datos, "TALVEBEX", "Reportes"), "reporte*.pdf").Max()
         Assert.Matches("reporte\d{8}_\d{6}\.pdf$", pdf)
-        ' iTextSharp.LGPLv2.Core leaves the file it wrote open (its OutputStreamCounter never closes
-        ' the FileStream): only the finalizer closes it.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         Dim lector As New PdfReader(pdf)
         Assert.Equal(2, lector.NumberOfPages)
         Dim pagina1 = Text.Encoding.ASCII.GetString(lector.GetPageContent(1))
