@@ -107,6 +107,9 @@ Module modNomina
         vSubTotal = totalPercepciones + totalOtrosPagos
         vTotal = (totalPercepciones + totalOtrosPagos) - totalImpuestosRetenidos - totalOtrasDeducciones
         bolNomina = True
+        ' A receipt carries none of the taxes or complements an invoice made before may have left.
+        bolIva = False : bolIeps = False : bolIvaRetenido = False : bolIsr = False : bolComplemento = False
+        vIVA = 0 : vIEPS = 0 : vIVARetenido = 0
 
     End Sub
 
@@ -180,8 +183,9 @@ Module modNomina
         Dim RGB1 As New iTextSharp.text.BaseColor(0, 74, 127)
         Try
             vNombreArchivo = vArchivoXml.Replace(".xml", ".pdf")
-            ' FileShare.None keeps the file locked until DOC.Close releases the stream.
-            wri = PdfWriter.GetInstance(DOC, New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
+            ' FileShare.None keeps the file locked until the stream is closed after DOC.Close.
+            Dim flujo As New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            wri = PdfWriter.GetInstance(DOC, flujo) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
             objEvent = New itsEventsNomina
             ' The footer is added by the page event, not by this method.
             wri.PageEvent = objEvent
@@ -908,6 +912,7 @@ Module modNomina
             cb.EndText()
             wri.Flush()
             DOC.Close() 'Cerramos el documento
+            flujo.Close()
             strProceso = "PDF Generado Correctamente"
             agregar_proceso()
         Catch ex As Exception
@@ -952,7 +957,8 @@ Module modNomina
         Dim RGB1 As New iTextSharp.text.BaseColor(0, 74, 127)
         Try
             vNombreArchivo = vArchivoXml.Replace(".xml", "VistaPrevia.pdf")
-            wri = PdfWriter.GetInstance(DOC, New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
+            Dim flujo As New FileStream(vNombreArchivo, FileMode.Create, FileAccess.Write, FileShare.None)
+            wri = PdfWriter.GetInstance(DOC, flujo) 'Se crea un objeto PDFWriter que nos va a ayudar a crear el documento PDF
             objEvent = New itsEventsNomina
             wri.PageEvent = objEvent
             DOC.Open() 'Se abre el documento
@@ -1500,6 +1506,7 @@ Module modNomina
             cb.EndText()
             wri.Flush()
             DOC.Close() 'Cerramos el documento
+            flujo.Close()
         Catch ex As Exception
             Throw New Exception("Error al generar archivo PDF (" & ex.Message & ")")
         Finally
@@ -1697,11 +1704,10 @@ Module modNomina
             cm.Parameters.AddWithValue("@subtotal", vSubTotal.ToString("C"))
             cm.Parameters.AddWithValue("@iva", CStr(vIVA))
             cm.Parameters.AddWithValue("@ieps", CStr(vIEPS))
-            cm.Parameters.AddWithValue("@ivaRet", CStr(totalImpuestosRetenidos))
-            cm.Parameters.AddWithValue("@isrRet", CStr(vISRRetenido))
-            ' Example: subtotal 5200 with vDescuento 10, vIVA 0 and vIEPS 0 gives 5200 - 520 =
-            ' 4680.
-            cm.Parameters.AddWithValue("@total", ((vSubTotal - (vSubTotal * (vDescuento / 100))) + vIVA - vIEPS).ToString("C"))
+            cm.Parameters.AddWithValue("@ivaRet", CStr(vIVARetenido))
+            ' The ISR withheld from the employee, and the net pay as the total.
+            cm.Parameters.AddWithValue("@isrRet", CStr(totalImpuestosRetenidos))
+            cm.Parameters.AddWithValue("@total", vTotal.ToString("C"))
             cm.Parameters.AddWithValue("@moneda", frmNomina.cboMoneda.Text)
             cm.Parameters.AddWithValue("@tipoCambio", frmNomina.cboTipoCambio.Text)
             cm.Parameters.AddWithValue("@descuento", CStr(totalOtrasDeducciones))
