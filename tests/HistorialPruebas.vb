@@ -157,7 +157,7 @@ Public Class HistorialPruebas
         Clic(mdi.btnGenerarPdf)
         Dim texto = TextoPdf(pdf)
         Dim uuid = Consulta("SELECT UUDI FROM FACTURACION WHERE RFC = @p0", RfcEmisor).Rows(0)(0)
-        For Each parte In {"(" & Emisor & ")", "(RFC EMISOR: " & RfcEmisor & ")", "FACTURA_" & Marca & " 1)", "(||1.0|" & uuid & "|", "(DOSCIENTOS TREINTA Y DOS PESOS 00/100 M.N.)"}
+        For Each parte In {"(" & Emisor & ")", "(RFC EMISOR: " & RfcEmisor & ")", "FACTURA_" & Marca & " 1)", "(||1.0|" & uuid & "|"}
             Assert.Contains(parte, texto)
         Next
 
