@@ -426,6 +426,9 @@ Partial Public Class frmFacturacion
         cboNombre.Text = my_new_xml_document.Item("cfdi:Comprobante").Attributes("emisor").Value
         cboNombreReceptor.Text = my_new_xml_document.Item("cfdi:Comprobante").Attributes("receptor").Value
         bolcargar = False
+        ' The issuer's loaders ask for the customer list to be reloaded, which would clear the
+        ' draft's customer on its tab.
+        bolCargarClientes = False
         my_new_xml_document = Nothing
         my_new_node = Nothing
         MyXmlTextReader = Nothing
@@ -481,6 +484,7 @@ Partial Public Class frmFacturacion
         cboFormaPago.SelectedIndex = 0
         cboMetodoPago.SelectedIndex = 0
         cboTipoCambio.SelectedIndex = 0
+        IsrRetencionPorsentaje = If(chkIsrRetenido.Checked, 10, 0)
         txtDescuento.Text = "0"
         chkComplemento.Enabled = True
         frmMdi.btnAbrirBorrador.Enabled = True

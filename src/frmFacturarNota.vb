@@ -12,14 +12,14 @@ Public Class frmFacturarNota
         Dim dataAdapter1 As New MySqlDataAdapter
         Dim dataGridView1 As New DataSet
 
-        ' Digits 9 to 12 of the barcode are the folio. CInt drops leading zeros, so "0042" is
-        ' searched as "42". A short or non-numeric code throws and ends in the Catch.
-        Dim Folio As String = CInt(Mid(txtCode_Barras.Text.ToString(), 9, 4))
-        ' Digits 1 to 8 are joined with slashes in groups of two, two and four, and are sent to
-        ' FECHA as text.
-        Dim FechaCode As String = Mid(txtCode_Barras.Text.ToString(), 1, 2) & "/" & (Mid(txtCode_Barras.Text.ToString(), 3, 2) & "/" & Mid(txtCode_Barras.Text.ToString(), 5, 4))
-
         Try
+            ' Digits 9 to 12 of the barcode are the folio. CInt drops leading zeros, so "0042" is
+            ' searched as "42". A short or non-numeric code throws and ends in the Catch.
+            Dim Folio As String = CInt(Mid(txtCode_Barras.Text.ToString(), 9, 4))
+            ' Digits 1 to 8 are joined with slashes in groups of two, two and four, and are sent to
+            ' FECHA as text.
+            Dim FechaCode As String = Mid(txtCode_Barras.Text.ToString(), 1, 2) & "/" & (Mid(txtCode_Barras.Text.ToString(), 3, 2) & "/" & Mid(txtCode_Barras.Text.ToString(), 5, 4))
+
             Mysqlconex.ConnectionString = strconexion
             Mysqlconex.Open()
 

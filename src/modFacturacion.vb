@@ -288,13 +288,13 @@ Module modFacturacion
                         ' Yes sends the support mail through mensajeSoporteTimbres and then opens
                         ' the purchase page in the default browser.
                         mensajeSoporteTimbres()
-                        System.Diagnostics.Process.Start("http://www.proveedor-timbres.example/timbres.php")
+                        abrirDocumento("http://www.proveedor-timbres.example/timbres.php")
                     End If
                 ElseIf timbres.Disponibles > contAvisoTimbres And timbresAsignados < contAvisoTimbres Then
                     Dim respuesta As MsgBoxResult = MsgBox("Tu numero actual de timbres asignados es: " & timbresAsignados & vbNewLine & " Contactenos para adquirir mas Timbres" & vbNewLine & vbNewLine & "¿Deceas adquirir ahora timbres?", MsgBoxStyle.YesNo, "Timbres")
                     If respuesta = MsgBoxResult.Yes Then
                         mensajeSoporteTimbres()
-                        System.Diagnostics.Process.Start("http://www.proveedor-timbres.example/timbres.php")
+                        abrirDocumento("http://www.proveedor-timbres.example/timbres.php")
                     End If
 
                 End If
@@ -2655,8 +2655,9 @@ Module modFacturacion
         End Using
     End Function
     ''' <summary>
-    ''' Opens a document with the desktop's program for its type. Mono on Linux refuses to shell-open
-    ''' a file that is not executable (Access denied), so there the desktop's opener is asked directly.
+    ''' Opens a document or a web address with the desktop's program for its type. Mono on Linux
+    ''' refuses to shell-open a file that is not executable (Access denied) and cannot shell-open an
+    ''' address, so there the desktop's opener is asked directly.
     ''' </summary>
     Public Sub abrirDocumento(ByVal ruta As String)
         If Environment.OSVersion.Platform = PlatformID.Unix Then

@@ -169,6 +169,8 @@ Public Class FacturacionPruebas
 
     <Fact>
     Public Sub NotaDeCreditoDeSucursalTimbraConLosContadoresDeLaSucursal()
+        ' The support mail goes to a port where nothing listens, and its error is answered.
+        Ejecutar("UPDATE EMISORES SET EMAIL = 'facturas@emisor.example', HOST = '127.0.0.1', PORT = '1' WHERE RFCEMISOR = @p0", rfcEmisor)
         Dim f = Abrir(notaCredito:=True)
         Elegir(f.cboNombre, empresa)
         f.chkSucursal.Checked = True
@@ -179,7 +181,8 @@ Public Class FacturacionPruebas
         Elegir(f.cboNombreReceptor, clienteNombre)
         AgregarConcepto(f, "1", "Devolucion", "100")
         f.tabFacturacion.SelectedIndex = 4
-        Clic(mdi.btnGenerar)
+        ' The branch's 9 stamps are under the warning's 10: Yes mails support and opens the purchase page.
+        Assert.Contains("http://www.proveedor-timbres.example/timbres.php", Abiertos(Sub() Clic(mdi.btnGenerar)))
         Dim raiz = Cfdi("NC_S12").DocumentElement
         Assert.Equal("egreso", raiz.GetAttribute("tipoDeComprobante"))
         Assert.Equal("Norte", raiz.GetAttribute("LugarExpedicion"))
@@ -202,10 +205,14 @@ Public Class FacturacionPruebas
         ruta = Path.GetDirectoryName(borrador)
         NomArchivo = Path.GetFileNameWithoutExtension(borrador)
         f.extraerXml_Borrador(borrador)
+        f.tabFacturacion.SelectedIndex = 1
         Assert.Equal({"2", "PIEZA", " Servicio", "$500.00", "$1,000.00"}, f.dgvConceptos.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value.ToString()))
         Assert.Equal({empresa, rfcEmisor, clienteNombre, "XAXX010101000", "Pendiente", "ingreso"}, {f.cboNombre.Text, f.txtRfc.Text, f.cboNombreReceptor.Text, f.txtRfcReceptor.Text, f.txtComentario.Text, f.cboTipoComprobante.Text})
         Assert.True(f.chkIsrRetenido.Checked)
         Assert.Equal(1060D, CDec(f.txtImporte.Text))
+        f.tabFacturacion.SelectedIndex = 4
+        Clic(mdi.btnGenerar)
+        Assert.Equal("XAXX010101000", Cfdi("FACTURA_F8").GetElementsByTagName("cfdi:Receptor")(0).Attributes("rfc").Value)
     End Sub
 
     <Fact>
@@ -242,6 +249,9 @@ Public Class FacturacionPruebas
         Assert.Equal(2, f.tabFacturacion.SelectedIndex)
         ' The modal note dialog was answered; its own Agregar click reads the barcode.
         Dim nota = MyProject.Forms.frmFacturarNota
+        nota.txtCode_Barras.Text = "123"
+        Clic(nota.btnAgregar)
+        Assert.StartsWith("Error | Error", Mensajes.Single())
         nota.txtCode_Barras.Text = "02011999" & folio
         Clic(nota.btnAgregar)
         Assert.Contains("Aviso | Nota Agregada", Mensajes)
@@ -304,6 +314,17 @@ Public Class FacturacionPruebas
         Dim pdf = TextoPdf(Path.Combine(Carpeta("FACTURA_F8"), "FACTURA_F8.pdf"))
         Assert.Contains("($900.00)", pdf)
         Assert.Contains("($930.00)", pdf)
+
+        ' The next wizard withholds only what its boxes show: 100 less 10 % plus IVA.
+        f.Close()
+        Clic(mdi.btnNuevaNc)
+        f = MyProject.Forms.frmFacturacion
+        ElegirEmisorYCliente(f)
+        AgregarConcepto(f, "1", "Devolucion", "100")
+        f.tabFacturacion.SelectedIndex = 4
+        Clic(mdi.btnGenerar)
+        Assert.Equal(104.4D, CDec(Cfdi("NC_F4").DocumentElement.GetAttribute("total")))
+        Assert.Equal("$104.40", Consulta("SELECT TOTAL FROM FACTURACION WHERE FACTURA = 'NC_F4' AND RFC = @p0", rfcEmisor).Rows(0)(0))
     End Sub
 
     <Fact>

@@ -21,14 +21,7 @@ Public Class InicioSesionPruebas
     <Fact>
     Public Sub FacturasEnPdfAbreLaCarpetaDeFacturas()
         Dim mdi = IniciarSesion("admin", "admin")
-        Dim registro = Environment.GetEnvironmentVariable("ABIERTOS_LOG")
-        IO.File.Delete(registro)
-        Clic(mdi.btnFacturasEnPdf)
-        For i = 1 To 50
-            If IO.File.Exists(registro) Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.Equal(Datos & "\TALVEBEX\facturacion\", IO.File.ReadAllText(registro).Trim())
+        Assert.Equal(Datos & "\TALVEBEX\facturacion\", Abiertos(Sub() Clic(mdi.btnFacturasEnPdf)).Trim())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -76,6 +76,18 @@ Public Module Programa
         metodo.Invoke(control, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>What the desktop's opener (stubs/opener) was asked to open while the action ran.</summary>
+    Public Function Abiertos(accion As Action) As String
+        Dim registro = Environment.GetEnvironmentVariable("ABIERTOS_LOG")
+        File.Delete(registro)
+        accion()
+        For i = 1 To 50
+            If File.Exists(registro) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return File.ReadAllText(registro)
+    End Function
+
     Public Function Consulta(sql As String, ParamArray valores() As Object) As DataTable
         Iniciar()
         Using cn As New MySqlConnection(modFacturacion.strconexion)

@@ -1,7 +1,8 @@
 ' Stand-in for the Office-style ribbon control library, written for this project (called members only).
 ' Ribbon: the control docked at the top of the main window. It holds real child controls: a header
 ' strip (the orb button and one button per tab) and a row of panels, each with its buttons and its
-' caption; only the active tab's panels are visible. The designer fills Tabs after construction, so
+' caption, that scrolls sideways when it is wider than the window; only the active tab's panels
+' are visible. The designer fills Tabs after construction, so
 ' the display is built when the handle is created.
 
 Imports System.Collections.Generic
@@ -15,6 +16,8 @@ Namespace System.Windows.Forms
         Private Const RibbonHeight As Integer = 128
         Private Const HeaderHeight As Integer = 26
         Private Const CaptionHeight As Integer = 16
+        ' Room under the panels for the row's scroll bar.
+        Private Shared ReadOnly ScrollHeight As Integer = SystemInformation.HorizontalScrollBarHeight
 
         Private Shared ReadOnly BackBlue As Color = Color.FromArgb(223, 236, 255)
         Private Shared ReadOnly HeaderBlue As Color = Color.FromArgb(191, 215, 245)
@@ -36,11 +39,12 @@ Namespace System.Windows.Forms
 
         Public Sub New()
             Dock = DockStyle.Top
-            Height = RibbonHeight
+            Height = RibbonHeight + ScrollHeight
             BackColor = BackBlue
 
             _body.Dock = DockStyle.Fill
             _body.WrapContents = False
+            _body.AutoScroll = True
             _body.Padding = New Padding(2)
             _body.BackColor = BackBlue
 
@@ -133,7 +137,7 @@ Namespace System.Windows.Forms
 
         ' The ribbon keeps its own height whatever size the designer gives it.
         Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
-            MyBase.SetBoundsCore(x, y, width, RibbonHeight, specified)
+            MyBase.SetBoundsCore(x, y, width, RibbonHeight + ScrollHeight, specified)
         End Sub
 
         ' Builds the tab headers and every tab's panels from Tabs (nothing is disposed on a tab
