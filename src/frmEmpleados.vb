@@ -186,23 +186,24 @@ Public Class frmEmpleados
         txtRegistroPatronal.Text = String.Empty
         txtNumEmpleado.Text = String.Empty
         txtCurp.Text = String.Empty
-        cboTipoRegimen.Text = String.Empty
+        ' Catalogue lists are saved by position: an emptied text would keep the selection on Mono.
+        cboTipoRegimen.SelectedIndex = -1
         txtNss.Text = String.Empty
         txtDepartamento.Text = String.Empty
         dtInicioLabores.Text = String.Empty
         txtPuesto.Text = String.Empty
-        cboTipoContrato.Text = String.Empty
-        cboTipoJornada.Text = String.Empty
-        cboPeriodoPago.Text = String.Empty
+        cboTipoContrato.SelectedIndex = -1
+        cboTipoJornada.SelectedIndex = -1
+        cboPeriodoPago.SelectedIndex = -1
         txtSalario.Text = String.Empty
-        cboRiesgoTrabajo.Text = String.Empty
+        cboRiesgoTrabajo.SelectedIndex = -1
         txtSueldoDiario.Text = String.Empty
-        cboBanco.Text = String.Empty
+        cboBanco.SelectedIndex = -1
         cboEmisor.Text = String.Empty
-        cboPeriodoPago.Text = String.Empty
-        cboTipoNomina.Text = String.Empty
+        cboPeriodoPago.SelectedIndex = -1
+        cboTipoNomina.SelectedIndex = -1
         txtRfc.Text = String.Empty
-        cboClaveEntidad.Text = String.Empty
+        cboClaveEntidad.SelectedIndex = -1
         txtRfc.Focus()
     End Sub
 

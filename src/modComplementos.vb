@@ -565,6 +565,20 @@ Module modComplementos
                     nomComplemento.Percepciones.Percepcion(n - 1).Concepto = row.Cells(1).Value.ToString
                     nomComplemento.Percepciones.Percepcion(n - 1).ImporteGravado = CDec(row.Cells(3).Value.ToString)
                     nomComplemento.Percepciones.Percepcion(n - 1).ImporteExento = CDec(row.Cells(4).Value.ToString)
+                    ' Overtime rows go under the 019 (horas extra) perception. Grid columns for
+                    ' overtime are: 0 type ("01 Dobles"), 1 days, 2 hours, 3 amount paid.
+                    If row.Cells(0).Value.ToString = "019" Then
+                        Dim h As Integer = 0
+                        For Each horas As DataGridViewRow In frmNomina.dgvHorasExtras.Rows
+                            ReDim Preserve nomComplemento.Percepciones.Percepcion(n - 1).HorasExtra(h)
+                            nomComplemento.Percepciones.Percepcion(n - 1).HorasExtra(h) = New Profact.TimbraCFDI33.NominaPercepcionesPercepcionHorasExtra
+                            nomComplemento.Percepciones.Percepcion(n - 1).HorasExtra(h).Dias = Val(horas.Cells(1).Value)
+                            nomComplemento.Percepciones.Percepcion(n - 1).HorasExtra(h).TipoHoras = Mid(horas.Cells(0).Value.ToString, 1, 2)
+                            nomComplemento.Percepciones.Percepcion(n - 1).HorasExtra(h).HorasExtra = Val(horas.Cells(2).Value)
+                            nomComplemento.Percepciones.Percepcion(n - 1).HorasExtra(h).ImportePagado = CDec(horas.Cells(3).Value.ToString)
+                            h += 1
+                        Next
+                    End If
                     n += 1
                 End If
             Next
@@ -599,6 +613,17 @@ Module modComplementos
                     nomComplemento.Deducciones.Deduccion(m - 1).Importe = CDec(row.Cells(3).Value.ToString)
                     m += 1
                 End If
+            Next
+            'incapacidades
+            ' Grid columns for disabilities are: 0 SAT type, 1 concept, 2 days, 3 amount.
+            Dim k As Integer = 0
+            For Each row As DataGridViewRow In frmNomina.dgvIncapacidades.Rows
+                ReDim Preserve nomComplemento.Incapacidades(k)
+                nomComplemento.Incapacidades(k) = New Profact.TimbraCFDI33.NominaIncapacidad
+                nomComplemento.Incapacidades(k).DiasIncapacidad = Val(row.Cells(2).Value)
+                nomComplemento.Incapacidades(k).TipoIncapacidad = row.Cells(0).Value.ToString
+                nomComplemento.Incapacidades(k).ImporteMonetario = CDec(row.Cells(3).Value.ToString)
+                k += 1
             Next
 
             Dim ns As New XmlSerializerNamespaces()

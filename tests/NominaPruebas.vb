@@ -70,8 +70,8 @@ Public Class NominaPruebas
         Fila(mdi, 2, nom.cboDescripcion, "019", True, nom.txtImporteGravado, "300")
         Fila(mdi, 3, nom.cboDescripcionDeducciones, "002", False, nom.txtImporteGravadoDeducciones, "600")
         Fila(mdi, 3, nom.cboDescripcionDeducciones, "001", True, nom.txtImporteGravadoDeducciones, "150")
-        Fila(mdi, 4, nom.cboIncapacidades, "02", True, nom.txtDiasIncapacidad, "2", nom.txtImporteDescuento, "100")
-        Fila(mdi, 5, nom.cboHorasExtras, "01", False, nom.txtNumeroHorasExtras, "3", nom.txtImporteHorasExtras, "")
+        Fila(mdi, 4, nom.cboIncapacidades, "02", True, nom.txtDiasIncapacidad, "2", nom.txtImporteDescuento, "500")
+        Fila(mdi, 5, nom.cboHorasExtras, "01", False, nom.txtNumeroDiasExtras, "1", nom.txtNumeroHorasExtras, "3", nom.txtImporteHorasExtras, "375")
         nom.tabFacturacion.SelectedIndex = 6
         Assert.Equal(2, nom.dgvConceptos.RowCount)
         Assert.Equal(2, nom.dgvDeducciones.RowCount)
@@ -106,6 +106,9 @@ Public Class NominaPruebas
         Dim tipos = Function(xpath As String, atributo As String) String.Join(",", doc.SelectNodes(xpath, ns).Cast(Of XmlElement).Select(Function(x) x.GetAttribute(atributo)))
         Assert.Equal("001,019", tipos("//nomina12:Percepcion", "TipoPercepcion"))
         Assert.Equal("002,001", tipos("//nomina12:Deduccion", "TipoDeduccion"))
+        Dim valores = Function(xpath As String, atributos As String) String.Join("|", atributos.Split("|"c).Select(Function(a) CType(nomina.SelectSingleNode(xpath, ns), XmlElement).GetAttribute(a)))
+        Assert.Equal("02|2|500.00", valores("nomina12:Incapacidades/nomina12:Incapacidad", "TipoIncapacidad|DiasIncapacidad|ImporteMonetario"))
+        Assert.Equal("01|1|3|375.00", valores("nomina12:Percepciones/nomina12:Percepcion[@TipoPercepcion='019']/nomina12:HorasExtra", "TipoHoras|Dias|HorasExtra|ImportePagado"))
         Dim receptor = CType(doc.SelectSingleNode("//nomina12:Receptor", ns), XmlElement)
         Assert.Equal("E", nomina.GetAttribute("TipoNomina"))
         Assert.Equal("99|01|01|99|670|MEX", String.Join("|", {"TipoRegimen", "TipoContrato", "TipoJornada", "PeriodicidadPago", "Banco", "ClaveEntFed"}.Select(Function(a) receptor.GetAttribute(a))))
@@ -224,6 +227,7 @@ Public Class NominaPruebas
         Assert.Equal("CONTADOR", Consulta("SELECT PUESTO FROM EMPLEADOS WHERE NOMBRE = @p0", nuevo).Rows(0)(0))
         emp.btnNuevo.PerformClick()
         Assert.True(emp.txtRfc.Enabled)
+        Assert.Equal({-1, -1, -1, -1, ""}, {emp.cboTipoRegimen.SelectedIndex, emp.cboTipoNomina.SelectedIndex, emp.cboPeriodoPago.SelectedIndex, emp.cboBanco.SelectedIndex, emp.cboBanco.Text})
         Assert.Equal({"Guardar | Guardar Empleado en Sistema", "Cuenta | Guardada", "Empleados | Registro modificado"}, Mensajes)
     End Sub
 

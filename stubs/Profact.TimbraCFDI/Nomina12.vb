@@ -15,6 +15,7 @@ Namespace Profact.TimbraCFDI33
         Public Receptor As NominaReceptor
         Public Percepciones As NominaPercepciones
         Public Deducciones As NominaDeducciones
+        <XmlArrayItem("Incapacidad", IsNullable:=False)> Public Incapacidades As NominaIncapacidad()
 
         <XmlAttribute()> Public Version As String = "1.2"
         <XmlAttribute()> Public TipoNomina As c_TipoNomina
@@ -85,14 +86,24 @@ Namespace Profact.TimbraCFDI33
         <XmlAttribute()> Public TotalExento As Decimal
     End Class
 
-    ' TipoPercepcion and TipoDeduccion are written as given: the SAT code ("001", "019"...).
+    ' TipoPercepcion and TipoDeduccion are written as given: the SAT code ("001", "019"...), as are
+    ' TipoHoras and TipoIncapacidad ("01"...).
     <XmlType(AnonymousType:=True, Namespace:=Nomina.NsNomina)>
     Public Class NominaPercepcionesPercepcion
+        <XmlElement("HorasExtra")> Public HorasExtra As NominaPercepcionesPercepcionHorasExtra()
         <XmlAttribute()> Public TipoPercepcion As String
         <XmlAttribute()> Public Clave As String
         <XmlAttribute()> Public Concepto As String
         <XmlAttribute()> Public ImporteGravado As Decimal
         <XmlAttribute()> Public ImporteExento As Decimal
+    End Class
+
+    <XmlType(AnonymousType:=True, Namespace:=Nomina.NsNomina)>
+    Public Class NominaPercepcionesPercepcionHorasExtra
+        <XmlAttribute()> Public Dias As Integer
+        <XmlAttribute()> Public TipoHoras As String
+        <XmlAttribute()> Public HorasExtra As Integer
+        <XmlAttribute()> Public ImportePagado As Decimal
     End Class
 
     <XmlType(AnonymousType:=True, Namespace:=Nomina.NsNomina)>
@@ -110,6 +121,13 @@ Namespace Profact.TimbraCFDI33
         <XmlAttribute()> Public Clave As String
         <XmlAttribute()> Public Concepto As String
         <XmlAttribute()> Public Importe As Decimal
+    End Class
+
+    <XmlType(AnonymousType:=True, Namespace:=Nomina.NsNomina)>
+    Public Class NominaIncapacidad
+        <XmlAttribute()> Public DiasIncapacidad As Integer
+        <XmlAttribute()> Public TipoIncapacidad As String
+        <XmlAttribute()> Public ImporteMonetario As Decimal
     End Class
 
     ' c_TipoNomina.
