@@ -173,7 +173,7 @@ Public Class frmCorreoTalvebex
 
             Dim rutaDelLogo As String = rutaLogo
             ' The text is not HTML-encoded, so any markup typed in the message is rendered.
-            Dim mensaje As String = txtMensaje.Text.Replace(vbNewLine, "<br/>")
+            Dim mensaje As String = txtMensaje.Text.Replace(vbNewLine, "<br/>").Replace(vbLf, "<br/>")
 
             ' The file extension decides the layout: an image is shown inline, anything else is
             ' attached. Contains is case-sensitive, so a ".PNG" file takes the attachment path.

@@ -16,8 +16,8 @@ Imports System.Windows.Forms.DataVisualization.Charting
 ''' </summary>
 Public Class frmGraficador
     ''' <summary>
-    ''' cargarDatos sets this flag and graficar clears it, so each query adds at most one series to
-    ''' the chart.
+    ''' cargarDatos and buscarDatos set this flag and graficar clears it, so each query adds at most
+    ''' one series to the chart.
     ''' </summary>
     Private bolGraficar As Boolean = False
 
@@ -137,8 +137,8 @@ Public Class frmGraficador
 
                 ' Binding selects the first row, which raises cboDatos.SelectedIndexChanged, so
                 ' cargarDatos runs at once for that value.
-                cboDatos.DataSource = mds.Tables(0)
                 cboDatos.DisplayMember = mds.Tables(0).Columns(0).Caption.ToString
+                cboDatos.DataSource = mds.Tables(0)
 
                 txtBuscar.Enabled = False
                 cboDatos.Enabled = True
@@ -179,8 +179,8 @@ Public Class frmGraficador
                 miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                 miadapater.Fill(mds)
 
-                cboDatos.DataSource = mds.Tables(0)
                 cboDatos.DisplayMember = mds.Tables(0).Columns(0).Caption.ToString
+                cboDatos.DataSource = mds.Tables(0)
                 txtBuscar.Enabled = False
                 cboDatos.Enabled = True
                 btnBuscar.Enabled = False
@@ -207,8 +207,8 @@ Public Class frmGraficador
                 miadapater.SelectCommand = New MySqlCommand(strQuery, micon)
                 miadapater.Fill(mds)
 
-                cboDatos.DataSource = mds.Tables(0)
                 cboDatos.DisplayMember = mds.Tables(0).Columns(0).Caption.ToString
+                cboDatos.DataSource = mds.Tables(0)
                 txtBuscar.Enabled = False
                 cboDatos.Enabled = True
                 btnBuscar.Enabled = False
@@ -495,6 +495,7 @@ Public Class frmGraficador
                 ' Rows are shown ordered by FECHA as text, not by ID.
                 dtsource.DefaultView.Sort = ("FECHA")
                 dgvOp.DataSource = dtsource
+                bolGraficar = True
             Else
                 MsgBox("Llena todos los Datos", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
             End If

@@ -223,10 +223,11 @@ Public Class HistorialPruebas
         f.cboEmisor.SelectedIndex = f.cboEmisor.FindStringExact(Emisor)
         Assert.Equal("ana@directorio9.example, beto@directorio9.example", f.txtPara.Text)
         f.txtAsunto.Text = "Ofertas"
+        f.txtMensaje.Text = "Hola" & vbLf & "Saludos" ' Mono's text box breaks lines with a line feed
         f.lbAdjunto.Text = adjunto
         f.btnEnviar.PerformClick()
         Dim correo = Smtp.Siguiente()
-        For Each parte In {"RCPT TO:<emisor@prueba9.example>", "RCPT TO:<ana@directorio9.example>", "RCPT TO:<beto@directorio9.example>", "filename=lista9.txt", "<imgLogo>"}
+        For Each parte In {"RCPT TO:<emisor@prueba9.example>", "RCPT TO:<ana@directorio9.example>", "RCPT TO:<beto@directorio9.example>", "filename=lista9.txt", "<imgLogo>", "<p>Hola<br/>Saludos</p>"}
             Assert.Contains(parte, correo)
         Next
         Assert.Single(correo.Split({"ana@directorio9.example"}, StringSplitOptions.None).Skip(1))

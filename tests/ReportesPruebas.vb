@@ -3,21 +3,22 @@ Imports Facturacion.My
 Imports iTextSharp.text.pdf
 
 ''' <summary>
-''' Reports (ribbon REPORTES, frmGraficador) over invoices of the test's own customer: two in
-''' January 2016 and one in November 2016, stored as the program writes them.
+''' Reports (ribbon REPORTES, frmGraficador) over invoices of the test's own customer, first in
+''' the list: two in January 2016 and one in November 2016, stored as the program writes them,
+''' with the customer's name as their comment.
 ''' </summary>
 Public Class ReportesPruebas
     Implements IDisposable
 
-    Private ReadOnly cliente As String = "REPORTES " & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private ReadOnly cliente As String = "0 REPORTES " & Guid.NewGuid().ToString("N").Substring(0, 8)
     Private mdi As frmMdi
     Private frm As frmGraficador
 
     Public Sub New()
         Ejecutar("INSERT INTO CUENTAS (NOMBRE, FAMILIA) VALUES (@p0, @p0)", cliente)
         For Each f In {"A1|15/01/2016", "A2|31/01/2016", "A3|15/11/2016"}
-            Ejecutar("INSERT INTO FACTURACION (CLIENTE, RFC, FACTURA, FECHA, SUBTOTAL, TOTAL, MONEDA, FAMILIA, METODO_PAGO) " &
-                     "VALUES (@p0, 'RPT010101AAA', @p1, @p2, '$1,234.50', '$1,432.02', 'MXN', @p0, '01 Efectivo')",
+            Ejecutar("INSERT INTO FACTURACION (CLIENTE, RFC, FACTURA, FECHA, SUBTOTAL, TOTAL, MONEDA, FAMILIA, METODO_PAGO, COMENTARIO) " &
+                     "VALUES (@p0, 'RPT010101AAA', @p1, @p2, '$1,234.50', '$1,432.02', 'MXN', @p0, '01 Efectivo', @p0)",
                      cliente, cliente & "-" & f.Split("|"c)(0), f.Split("|"c)(1))
         Next
         mdi = IniciarSesion("admin", "admin")
@@ -25,11 +26,16 @@ Public Class ReportesPruebas
         frm = MyProject.Forms.frmGraficador
     End Sub
 
-    ''' <summary>A user's search: year, month (0 = Enero), report type, value, then BUSCAR DATOS.</summary>
-    Private Sub Buscar(mes As Integer, tipo As String, dato As String)
+    ''' <summary>Year, month (0 = Enero) and report type, as a user chooses them.</summary>
+    Private Sub Elegir(mes As Integer, tipo As String)
         frm.cboAño.Text = "2016"
         frm.cboMes.SelectedIndex = mes
         frm.cboTipoReporte.Text = tipo
+    End Sub
+
+    ''' <summary>A user's search: year, month, report type, value, then BUSCAR DATOS.</summary>
+    Private Sub Buscar(mes As Integer, tipo As String, dato As String)
+        Elegir(mes, tipo)
         frm.cboDatos.Text = dato
         Clic(mdi.btnBuscarDatos)
     End Sub
@@ -51,6 +57,26 @@ Public Class ReportesPruebas
         Buscar(0, "CLIENTE", cliente)
         Assert.Equal({cliente & "-A1", cliente & "-A2"}, Facturas())
         Assert.Equal("$1,432.02", frm.dgvOp.Rows(0).Cells("TOTAL").Value)
+    End Sub
+
+    <Fact>
+    Public Sub ElegirClienteMuestraAlPrimeroConSusFacturasDelMes()
+        Elegir(0, "CLIENTE")
+        Assert.Equal(cliente, frm.cboDatos.Text)
+        Assert.Equal({cliente & "-A1", cliente & "-A2"}, Facturas())
+    End Sub
+
+    <Fact>
+    Public Sub GraficarUnaBusquedaPorComentarioLaNombraEnLaGraficaYEnElPdf()
+        Elegir(0, "COMENTARIO")
+        frm.txtBuscar.Text = cliente
+        frm.btnBuscar.PerformClick()
+        Clic(mdi.btnGraficar)
+        Dim serie = frm.chrOp.Series.Single()
+        Assert.Equal({"REPORTE COMENTARIO - " & cliente & " - Enero", "2"}, {serie.Name, serie.Points.Single().YValues(0).ToString()})
+        Clic(mdi.btnImprimir)
+        Dim lector As New PdfReader(Directory.GetFiles(Path.Combine(Datos, "TALVEBEX", "Reportes"), "reporte*.pdf").Max())
+        Assert.Contains("(REPORTE COMENTARIO - " & cliente & " - Enero)", Text.Encoding.ASCII.GetString(lector.GetPageContent(1)))
     End Sub
 
     <Fact>
