@@ -173,6 +173,10 @@ Public Class frmEmpleados
         btnGuardar.Enabled = True
         btnCancelar.Enabled = True
         btnNuevo.Enabled = False
+        ' Lists are saved by position, and Mono keeps the selection of a list whose text is emptied.
+        For Each lista As ComboBox In {cboTipoRegimen, cboTipoContrato, cboTipoJornada, cboPeriodoPago, cboRiesgoTrabajo, cboBanco, cboTipoNomina, cboClaveEntidad}
+            lista.SelectedIndex = -1
+        Next
         cboNombre.Text = String.Empty
         txtCalleReceptor.Text = String.Empty
         txtColoniaReceptor.Text = String.Empty
@@ -186,24 +190,23 @@ Public Class frmEmpleados
         txtRegistroPatronal.Text = String.Empty
         txtNumEmpleado.Text = String.Empty
         txtCurp.Text = String.Empty
-        ' Catalogue lists are saved by position: an emptied text would keep the selection on Mono.
-        cboTipoRegimen.SelectedIndex = -1
+        cboTipoRegimen.Text = String.Empty
         txtNss.Text = String.Empty
         txtDepartamento.Text = String.Empty
         dtInicioLabores.Text = String.Empty
         txtPuesto.Text = String.Empty
-        cboTipoContrato.SelectedIndex = -1
-        cboTipoJornada.SelectedIndex = -1
-        cboPeriodoPago.SelectedIndex = -1
+        cboTipoContrato.Text = String.Empty
+        cboTipoJornada.Text = String.Empty
+        cboPeriodoPago.Text = String.Empty
         txtSalario.Text = String.Empty
-        cboRiesgoTrabajo.SelectedIndex = -1
+        cboRiesgoTrabajo.Text = String.Empty
         txtSueldoDiario.Text = String.Empty
-        cboBanco.SelectedIndex = -1
+        cboBanco.Text = String.Empty
         cboEmisor.Text = String.Empty
-        cboPeriodoPago.SelectedIndex = -1
-        cboTipoNomina.SelectedIndex = -1
+        cboPeriodoPago.Text = String.Empty
+        cboTipoNomina.Text = String.Empty
         txtRfc.Text = String.Empty
-        cboClaveEntidad.SelectedIndex = -1
+        cboClaveEntidad.Text = String.Empty
         txtRfc.Focus()
     End Sub
 
