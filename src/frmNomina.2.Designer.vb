@@ -1363,7 +1363,7 @@ Partial Class frmNomina
         '
         Me.cboHorasExtras.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboHorasExtras.FormattingEnabled = True
-        Me.cboHorasExtras.Items.AddRange(New Object() {"01 Dobles", "03 Triples"})
+        Me.cboHorasExtras.Items.AddRange(New Object() {"01 Dobles", "02 Triples"})
         Me.cboHorasExtras.Location = New System.Drawing.Point(42, 52)
         Me.cboHorasExtras.Name = "cboHorasExtras"
         Me.cboHorasExtras.Size = New System.Drawing.Size(310, 21)

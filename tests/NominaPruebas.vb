@@ -71,7 +71,7 @@ Public Class NominaPruebas
         Fila(mdi, 3, nom.cboDescripcionDeducciones, "002", False, nom.txtImporteGravadoDeducciones, "600")
         Fila(mdi, 3, nom.cboDescripcionDeducciones, "001", True, nom.txtImporteGravadoDeducciones, "150")
         Fila(mdi, 4, nom.cboIncapacidades, "02", True, nom.txtDiasIncapacidad, "2", nom.txtImporteDescuento, "500")
-        Fila(mdi, 5, nom.cboHorasExtras, "01", False, nom.txtNumeroDiasExtras, "1", nom.txtNumeroHorasExtras, "3", nom.txtImporteHorasExtras, "375")
+        Fila(mdi, 5, nom.cboHorasExtras, "02", False, nom.txtNumeroDiasExtras, "1", nom.txtNumeroHorasExtras, "3", nom.txtImporteHorasExtras, "375")
         nom.tabFacturacion.SelectedIndex = 6
         Assert.Equal(2, nom.dgvConceptos.RowCount)
         Assert.Equal(2, nom.dgvDeducciones.RowCount)
@@ -108,7 +108,7 @@ Public Class NominaPruebas
         Assert.Equal("002,001", tipos("//nomina12:Deduccion", "TipoDeduccion"))
         Dim valores = Function(xpath As String, atributos As String) String.Join("|", atributos.Split("|"c).Select(Function(a) CType(nomina.SelectSingleNode(xpath, ns), XmlElement).GetAttribute(a)))
         Assert.Equal("02|2|500.00", valores("nomina12:Incapacidades/nomina12:Incapacidad", "TipoIncapacidad|DiasIncapacidad|ImporteMonetario"))
-        Assert.Equal("01|1|3|375.00", valores("nomina12:Percepciones/nomina12:Percepcion[@TipoPercepcion='019']/nomina12:HorasExtra", "TipoHoras|Dias|HorasExtra|ImportePagado"))
+        Assert.Equal("02|1|3|375.00", valores("nomina12:Percepciones/nomina12:Percepcion[@TipoPercepcion='019']/nomina12:HorasExtra", "TipoHoras|Dias|HorasExtra|ImportePagado"))
         Dim receptor = CType(doc.SelectSingleNode("//nomina12:Receptor", ns), XmlElement)
         Assert.Equal("E", nomina.GetAttribute("TipoNomina"))
         Assert.Equal("99|01|01|99|670|MEX", String.Join("|", {"TipoRegimen", "TipoContrato", "TipoJornada", "PeriodicidadPago", "Banco", "ClaveEntFed"}.Select(Function(a) receptor.GetAttribute(a))))
