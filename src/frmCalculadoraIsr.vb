@@ -2,6 +2,8 @@ Imports MySql.Data.MySqlClient
 
 Public Class frmCalculadoraIsr
 
+    Private tarifaEncontrada As Boolean
+
     Private Sub frmCalculadoraIsr_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Mensual is preselected; text typed into the combo can leave no item selected, and then
         ' no branch runs and 0 is shown.
@@ -22,10 +24,15 @@ Public Class frmCalculadoraIsr
     End Sub
 
     Private Sub btnCalcular_Click(sender As Object, e As EventArgs) Handles btnCalcular.Click
-        ' Non-numeric text makes CDbl throw, and it parses with the current culture.
+        ' Non-numeric text is rejected before CDbl, which parses with the current culture.
+        If Not IsNumeric(txtSueldo.Text) Then
+            MsgBox("Sueldo no válido", MsgBoxStyle.Exclamation, "Error")
+            Exit Sub
+        End If
         Dim sueldoGravableCal As Double = CDbl(txtSueldo.Text)
 
         Dim isr As Double = 0.0
+        tarifaEncontrada = True
 
         If cboPerioPeriodo.SelectedIndex = 0 Then
             ' cargarImpuestos and cargarSubsidio search by sueldoCalculadora, so it must hold the
@@ -69,12 +76,17 @@ Public Class frmCalculadoraIsr
             isr = (isr / 30.4) * 7.6
         End If
 
+        If Not tarifaEncontrada Then
+            txtResultado.Text = ""
+            Exit Sub
+        End If
         txtResultado.Text = CStr(isr)
 
 
     End Sub
 
     Sub cargarImpuestos()
+        tarifaEncontrada = False
 
         Dim cnn As New MySqlConnection
         Dim cmd As New MySqlCommand
@@ -93,8 +105,8 @@ Public Class frmCalculadoraIsr
             da.SelectCommand = New MySqlCommand(sql, cnn)
             da.SelectCommand.Parameters.AddWithValue("@sueldo", CDec(sueldoCalculadora))
             da.Fill(ds, "IMPUESTOS")
-            ' When no bracket matches or the query fails, these fields are not updated and the
-            ' calculation uses whatever they held before.
+            ' When no bracket matches, as for 0, no tax applies. When the query fails, no result
+            ' is shown.
             If ds.Tables("IMPUESTOS").DefaultView.Count > 0 Then
                 'TIMBRADO
                 limiteInferior = CDbl(ds.Tables("IMPUESTOS").Rows(0).Item("LIMITE_INF").ToString().Trim)
@@ -102,7 +114,12 @@ Public Class frmCalculadoraIsr
                 cuotaFija = CDbl(ds.Tables("IMPUESTOS").Rows(0).Item("CUOTA_FIJA").ToString().Trim)
                 porsentajeExedente = CDbl(ds.Tables("IMPUESTOS").Rows(0).Item("PORSENTAJE").ToString().Trim)
 
+            Else
+                limiteInferior = 0
+                cuotaFija = 0
+                porsentajeExedente = 0
             End If
+            tarifaEncontrada = True
 
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
@@ -138,6 +155,8 @@ Public Class frmCalculadoraIsr
                 limiteSuperiorSubsidio = CDbl(ds.Tables("SUBSIDIO_EMPLEO").Rows(0).Item("LIMITE_SUP").ToString().Trim)
                 cuotaFijaSubsidio = CDbl(ds.Tables("SUBSIDIO_EMPLEO").Rows(0).Item("CUOTA_FIJA").ToString().Trim)
 
+            Else
+                cuotaFijaSubsidio = 0
             End If
 
         Catch ex As Exception

@@ -245,7 +245,13 @@ Public Class NominaPruebas
         calc.txtSueldo.Text = "1250"
         calc.btnCalcular.PerformClick()
         Assert.Equal(-6.692168, CDbl(calc.txtResultado.Text), 6)
+        calc.txtSueldo.Text = "0" ' below the first bracket: no tax
+        calc.btnCalcular.PerformClick()
+        Assert.Equal("0", calc.txtResultado.Text)
         Assert.Empty(Mensajes)
+        calc.txtSueldo.Text = ""
+        calc.btnCalcular.PerformClick()
+        Assert.Equal({"Error | Sueldo no válido"}, Mensajes)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
