@@ -146,23 +146,22 @@ Public Class frmCorreoTalvebex
 
     Sub mandar_correos()
 
-        Dim mme As New System.Net.Mail.MailMessage
+        Using mme As New System.Net.Mail.MailMessage
         Dim SmtpMailObj As New System.Net.Mail.SmtpClient
-        ' The login user is whatever is in txtDe, so editing that field changes the account used.
-        SmtpMailObj.Credentials = New System.Net.NetworkCredential(txtDe.Text.Trim, strpassmail)
-        SmtpMailObj.Host = strhost
-        ' strport is converted implicitly to Integer. A non-numeric PORT throws here, before any
-        ' Try.
-        SmtpMailObj.Port = strport
-        SmtpMailObj.EnableSsl = bolSsl
 
         Try
+            ' The login user is whatever is in txtDe, so editing that field changes the account used.
+            SmtpMailObj.Credentials = New System.Net.NetworkCredential(txtDe.Text.Trim, strpassmail)
+            SmtpMailObj.Host = strhost
+            ' strport is converted implicitly to Integer. A non-numeric PORT throws here.
+            SmtpMailObj.Port = strport
+            SmtpMailObj.EnableSsl = bolSsl
+
             ' The sender is also the only visible recipient, so clients never see each other's
             ' addresses.
             mme.To.Add(txtDe.Text.Trim)
             ' Bcc.Add parses the comma-separated list built by cargar_destinatrios, so every
-            ' client goes in blind copy. An empty list makes Add throw ArgumentException, which
-            ' the SmtpException catch below does not handle.
+            ' client goes in blind copy. An empty list makes Add throw ArgumentException.
             mme.Bcc.Add(txtPara.Text.Trim)
             mme.From = New MailAddress(txtDe.Text, cboEmisor.Text, System.Text.Encoding.UTF8)
             mme.Subject = txtAsunto.Text.ToString()
@@ -206,7 +205,7 @@ Public Class frmCorreoTalvebex
                 If lbAdjunto.Text <> String.Empty Then
                     If File.Exists(lbAdjunto.Text) Then
 
-                        Dim adjunto As LinkedResource = New LinkedResource(lbAdjunto.Text, "image/jpeg")
+                        Dim adjunto As LinkedResource = New LinkedResource(lbAdjunto.Text, If(lbAdjunto.Text.Contains(".png"), "image/png", "image/jpeg"))
                         adjunto.ContentId = "imgFondo"
 
                         av.LinkedResources.Add(adjunto)
@@ -262,7 +261,7 @@ Public Class frmCorreoTalvebex
             End If
 
 
-        Catch ex As SmtpException
+        Catch ex As Exception
             MessageBox.Show(ex.ToString, "Error!", MessageBoxButtons.OK)
             Exit Sub
         End Try
@@ -271,10 +270,12 @@ Public Class frmCorreoTalvebex
         Try
             SmtpMailObj.Send(mme)
             MessageBox.Show("Mensaje enviado correctamente", "Exito!", MessageBoxButtons.OK)
-            SmtpMailObj.Dispose()
         Catch ex As SmtpException
             MessageBox.Show(ex.ToString, "Error!", MessageBoxButtons.OK)
+        Finally
+            SmtpMailObj.Dispose()
         End Try
+        End Using
 
     End Sub
 

@@ -231,6 +231,12 @@ Public Class HistorialPruebas
             Assert.Contains(parte, correo)
         Next
         Assert.Single(correo.Split({"ana@directorio9.example"}, StringSplitOptions.None).Skip(1))
+
+        ' With no contacts the list is empty: the error is shown and nothing is sent.
+        f.txtPara.Text = ""
+        f.btnEnviar.PerformClick()
+        EsperarMensaje("Error! | System.ArgumentException")
+        Assert.Empty(Smtp.Mensajes)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
