@@ -83,11 +83,12 @@ Public Class frmDirectorio
         Try
             cnn.ConnectionString = strconexion
             cnn.Open()
-            Dim sql = String.Format("SELECT * FROM DIRECTORIO WHERE NOMBRE = @nombre")
+            Dim sql = String.Format("SELECT * FROM DIRECTORIO WHERE NOMBRE = @nombre AND CLIENTE = @cliente")
             da.SelectCommand = New MySqlCommand(sql, cnn)
             da.SelectCommand.Parameters.AddWithValue("@nombre", valor)
+            da.SelectCommand.Parameters.AddWithValue("@cliente", cboCliente.Text.ToString)
             da.Fill(ds, "DIRECTORIO")
-            ' The lookup is by name alone, across all clients; when several rows share a name,
+            ' The lookup is by name within the selected client; when several rows share a name,
             ' only the first one is shown.
             If ds.Tables("DIRECTORIO").DefaultView.Count > 0 Then
                 ' txtId is the only source of the key used by the UPDATE in btnActualizar_Click.
@@ -278,6 +279,10 @@ Public Class frmDirectorio
                 cmd.Parameters.AddWithValue("@id", txtId.Text)
                 Dim FilasAfectadas As Integer
                 FilasAfectadas = cmd.ExecuteNonQuery
+                If FilasAfectadas = 0 Then
+                    MsgBox("No se encontró el registro a modificar", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Alerta")
+                    Exit Sub
+                End If
 
                 MsgBox("Registro Modificado", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Aviso")
                 btnActualizar.Enabled = False
