@@ -213,11 +213,12 @@ Public Class frmEmpleados
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
 
         GuardarCuentas()
-        ' These three boxes are disabled whatever GuardarCuentas did, including when it refused,
-        ' was declined or failed.
-        txtRfc.Enabled = False
-        txtNss.Enabled = False
-        txtCurp.Enabled = False
+        ' These three boxes are disabled only after a successful save, which turns Save off.
+        If Not btnGuardar.Enabled Then
+            txtRfc.Enabled = False
+            txtNss.Enabled = False
+            txtCurp.Enabled = False
+        End If
     End Sub
 
     Private Sub GuardarCuentas()
@@ -353,9 +354,9 @@ Public Class frmEmpleados
         Try
             conn.ConnectionString = strconexion
 
-            ' NOMBRE is both set and matched from the same parameter. The statement therefore
-            ' finds rows by the name currently in cboNombre and updates every row that carries
-            ' that name.
+            ' NOMBRE is set from the name currently in cboNombre and matched against the name
+            ' last selected there, so an edited name still finds its record. Every row that
+            ' carries the selected name is updated.
             Dim sql As String = "UPDATE EMPLEADOS SET RFC =(@rfc), " &
                 "NOMBRE =(@nombre), " &
                 "CALLE =(@calle), " &
@@ -385,7 +386,7 @@ Public Class frmEmpleados
                 "BANCO =(@banco), " &
                 "TIPO_NOMINA =(@tipo_nomina), " &
                 "CLAVE_ENTIDAD =(@clave_entidad) " &
-                "WHERE NOMBRE =(@nombre) "
+                "WHERE NOMBRE =(@nombre_anterior) "
             conn.Open()
             command = New MySqlCommand(sql, conn)
             command.Parameters.AddWithValue("@rfc", txtRfc.Text)
@@ -419,6 +420,7 @@ Public Class frmEmpleados
             command.Parameters.AddWithValue("@clave_entidad", CStr(cboClaveEntidad.SelectedIndex))
 
 
+            command.Parameters.AddWithValue("@nombre_anterior", cliente)
             Dim rowsUpdated As Integer = command.ExecuteNonQuery()
 
             conn.Close()

@@ -204,6 +204,8 @@ Public Class NominaPruebas
         Dim nuevo = empleado & " NUEVO"
         emp.btnNuevo.PerformClick()
         emp.cboNombre.Text = nuevo
+        emp.btnGuardar.PerformClick()
+        Assert.True(emp.txtRfc.Enabled) ' refused for want of an RFC, which can still be typed
         emp.txtRfc.Text = "NUEV900101AB1"
         emp.txtCurp.Text = "NUEV900101HDFRRN01"
         emp.cboTipoRegimen.SelectedIndex = 0
@@ -225,10 +227,16 @@ Public Class NominaPruebas
         emp.txtPuesto.Text = "OTRO"
         emp.btnCancelar.PerformClick()
         Assert.Equal("CONTADOR", Consulta("SELECT PUESTO FROM EMPLEADOS WHERE NOMBRE = @p0", nuevo).Rows(0)(0))
+        ' A name edited while modifying renames the record.
+        Elegir(emp.cboNombre, nuevo)
+        emp.btnModificar.PerformClick()
+        emp.cboNombre.Text = nuevo & " B"
+        emp.btnActualizar.PerformClick()
+        Assert.Equal("CONTADOR", Consulta("SELECT PUESTO FROM EMPLEADOS WHERE NOMBRE = @p0", nuevo & " B").Rows(0)(0))
         emp.btnNuevo.PerformClick()
         Assert.True(emp.txtRfc.Enabled)
         Assert.Equal({-1, -1, -1, -1, ""}, {emp.cboTipoRegimen.SelectedIndex, emp.cboTipoNomina.SelectedIndex, emp.cboPeriodoPago.SelectedIndex, emp.cboBanco.SelectedIndex, emp.cboBanco.Text})
-        Assert.Equal({"Guardar | Guardar Empleado en Sistema", "Cuenta | Guardada", "Empleados | Registro modificado"}, Mensajes)
+        Assert.Equal({"Guardar | Guardar Empleado en Sistema", "Alerta | Introduce Referencia de Cliente Y Nombre", "Guardar | Guardar Empleado en Sistema", "Cuenta | Guardada", "Empleados | Registro modificado", "Empleados | Registro modificado"}, Mensajes)
     End Sub
 
     <Fact>
