@@ -228,7 +228,7 @@ Partial Public Class frmFacturacion
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        cargar_productos()
+        Me.Invoke(New MethodInvoker(AddressOf cargar_productos))
 
     End Sub
 
