@@ -314,6 +314,7 @@ Partial Public Class frmFacturacion
         Dim MyXmlTextReader As New System.Xml.XmlTextReader(path)
         my_new_xml_document = New System.Xml.XmlDocument()
         my_new_xml_document.Load(path)
+        Dim filasConceptos As Integer = my_new_xml_document.GetElementsByTagName("cfdi:Concepto").Count - 1
 
         i = 0
         j = 0
@@ -327,9 +328,13 @@ Partial Public Class frmFacturacion
                             While MyXmlTextReader.MoveToNextAttribute()
                                 If count >= 1 Then
                                     ' ReDim Preserve may only resize the last dimension, so rows
-                                    ' stay fixed at 0..10. That caps a draft at 11 concepts. Only
+                                    ' are sized once to the draft's concept count. Only
                                     ' the columns grow, one per attribute of the first concept.
-                                    ReDim Preserve arrayContenedor(10, count - 1)
+                                    If count = 1 Then
+                                        ReDim arrayContenedor(filasConceptos, 0)
+                                    Else
+                                        ReDim Preserve arrayContenedor(filasConceptos, count - 1)
+                                    End If
                                     ReDim Preserve arrayNombres(count - 1)
                                     count = count + 1
                                 End If
@@ -354,6 +359,7 @@ Partial Public Class frmFacturacion
                     End If
             End Select
         End While
+        MyXmlTextReader.Close()
 
 
         Dim sumatoria As Decimal

@@ -197,6 +197,10 @@ Public Class FacturacionPruebas
         Dim f = FacturaLista()
         f.txtComentario.Text = "Pendiente"
         f.chkIsrRetenido.Checked = True
+        For k = 1 To 11 ' twelve concepts in all
+            AgregarConcepto(f, "1", "Extra", "0")
+        Next
+        f.tabFacturacion.SelectedIndex = 4
         Clic(mdi.btnBorrador)
         Dim borrador = Directory.GetFiles(Path.Combine(Datos, "TALVEBEX", "Borradores"), "Borrador_" & clienteNombre & "_*.xml").Single()
         Cerrar()
@@ -206,6 +210,7 @@ Public Class FacturacionPruebas
         NomArchivo = Path.GetFileNameWithoutExtension(borrador)
         f.extraerXml_Borrador(borrador)
         f.tabFacturacion.SelectedIndex = 1
+        Assert.Equal(12, f.dgvConceptos.RowCount)
         Assert.Equal({"2", "PIEZA", " Servicio", "$500.00", "$1,000.00"}, f.dgvConceptos.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value.ToString()))
         Assert.Equal({empresa, rfcEmisor, clienteNombre, "XAXX010101000", "Pendiente", "ingreso"}, {f.cboNombre.Text, f.txtRfc.Text, f.cboNombreReceptor.Text, f.txtRfcReceptor.Text, f.txtComentario.Text, f.cboTipoComprobante.Text})
         Assert.True(f.chkIsrRetenido.Checked)
