@@ -274,10 +274,9 @@ Partial Public Class frmNomina
                 txtSerie.Text = ds.Tables("EMISORES").Rows(0).Item("SERIE").ToString.Trim
                 ' Kept as frmFacturacion keeps them, for chkMatriz_CheckedChanged to put back.
                 vSerieEmisor = txtSerie.Text
-                ' The trimmed FOLIO_EGRESO string plus 1 goes through numeric conversion, so "41"
-                ' becomes "42". An empty or non-numeric folio throws, and the Catch then leaves
-                ' REGIMEN, EXPEDICION and the certificate, key and logo values unset.
-                txtFolio.Text = CStr(ds.Tables("EMISORES").Rows(0).Item("FOLIO_EGRESO").ToString.Trim + 1)
+                ' The trimmed FOLIO_EGRESO string goes through Val and gets 1 added, so "41"
+                ' becomes "42". An empty folio counts as 0 and gives "1".
+                txtFolio.Text = CStr(Val(ds.Tables("EMISORES").Rows(0).Item("FOLIO_EGRESO").ToString.Trim) + 1)
                 vFolioIngreso = txtFolio.Text
                 txtRegFisc.Text = ds.Tables("EMISORES").Rows(0).Item("REGIMEN").ToString.Trim
                 txtExpedicion.Text = ds.Tables("EMISORES").Rows(0).Item("EXPEDICION").ToString.Trim
@@ -294,9 +293,9 @@ Partial Public Class frmNomina
                 ' The warning fires only when the expiry falls in the current calendar month and
                 ' year. An expiry on the 2nd of next month gives no warning on the 30th.
                 If DateDiff("m", strVIgencia, strFechaActual) = 0 And DateDiff("yyyy", strVIgencia, strFechaActual) = 0 Then
-                    ' The day count is today minus the expiry date. While the expiry is still
-                    ' ahead it is negative: expiry on the 20th, today the 5th gives -15.
-                    MsgBox(CStr(DateDiff("d", strVIgencia, strFechaActual)) & " Dias" + " para que caduque tu certificado (.cer)", MsgBoxStyle.Information, "vencimiento")
+                    ' The day count is the expiry date minus today: expiry on the 20th, today
+                    ' the 5th gives 15.
+                    MsgBox(CStr(DateDiff("d", strFechaActual, strVIgencia)) & " Dias" + " para que caduque tu certificado (.cer)", MsgBoxStyle.Information, "vencimiento")
                 End If
             End If
         Catch ex As Exception
