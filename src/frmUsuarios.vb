@@ -47,6 +47,8 @@ Public Class frmUsuarios
 
             If cboUsuario.Text = "" Or txtContraseña.Text = "" Then
                 MsgBox("Llena todos los datos", vbInformation, "Error")
+            ElseIf txtContraseña.Text <> txtConfirmar.Text Then
+                MsgBox("Contraseñas Incorrectas", vbInformation, "Error")
             Else
 
                 If filas > 0 Then
@@ -97,7 +99,7 @@ Public Class frmUsuarios
                 cnn.ConnectionString = strconexion
                 Dim resp = MessageBox.Show("Eliminar Usuario", "Eliminar", MessageBoxButtons.YesNo)
                 If resp = Windows.Forms.DialogResult.Yes Then
-                    Dim sql As String = "DELETE FROM USUARIOS WHERE Usuarios =  (@usuario) "
+                    Dim sql As String = "DELETE FROM USUARIOS WHERE Usuarios =  (@usuario) AND COALESCE(TERMINAL,'') <> 'GENERAL' "
                     cnn.Open()
                     cmd = New MySqlCommand(sql, cnn)
                     cmd.Parameters.AddWithValue("@usuario", cboUsuario.Text)

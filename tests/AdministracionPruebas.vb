@@ -68,6 +68,11 @@ Public Class AdministracionPruebas
         f.cboTerminal.Text = "SUCURSAL"
         Elegir(f.cboEmisor, Emisor)
         Elegir(f.cboSucursal, Sucursal)
+        f.txtConfirmar.Text = "unp"
+        f.btnGuardar.PerformClick()
+        Assert.Contains("Error | Contraseñas Incorrectas", Mensajes)
+        Assert.Equal(0, Consulta("SELECT ID FROM USUARIOS WHERE Usuarios = @p0", Usuario).Rows.Count)
+        f.txtConfirmar.Text = "uno"
         f.btnGuardar.PerformClick()
         Dim fila = Consulta("SELECT TERMINAL, EMISOR, SUCURSAL FROM USUARIOS WHERE Usuarios = @p0", Usuario).Rows(0)
         Assert.Equal({"SUCURSAL", Emisor, Sucursal}, fila.ItemArray)
