@@ -11,8 +11,8 @@ Module modAddenda
     Public arrayDatos(12), arrayRecepcion(30), ruta, NomArchivo As String
     ''' <summary>
     ''' Row is the concept index and column is the attribute position. ReDim Preserve can only grow
-    ''' the last dimension, so rows stay fixed at 0 to 10, which allows eleven concept lines at
-    ''' most.
+    ''' the last dimension, so the rows are sized from the concept count before each file is
+    ''' read.
     ''' </summary>
     Public arrayContenedor(10, 0), arrayNombres(0) As String
     Public ctrl As New Control
@@ -44,11 +44,13 @@ Module modAddenda
         'Aquí se definen los datos del proveedor
         arrayDatos(0) = "facturas@cliente.example"
 
+        ReDim arrayContenedor(Math.Max(10, xmlDocumento.GetElementsByTagName("cfdi:Concepto").Count - 1), 0)
         Dim reader As New XmlTextReader(frmAddenda.txtAddenda.Text)
         reader.XmlResolver = Nothing
         i = 0
         j = 0
         count = 1
+        Try
         While reader.Read
 
 
@@ -64,11 +66,14 @@ Module modAddenda
 
                                 If count >= 1 Then
                                     ' Count starts at 1 and is set to 0 after the first concept,
-                                    ' so only the first concept widens the columns. Later concepts
-                                    ' must have no more attributes than the first.
-                                    ReDim Preserve arrayContenedor(10, count - 1)
+                                    ' so the first concept sets the columns. A later concept with
+                                    ' more attributes widens them below.
+                                    ReDim Preserve arrayContenedor(UBound(arrayContenedor, 1), count - 1)
                                     ReDim Preserve arrayNombres(count - 1)
                                     count += 1
+                                ElseIf j > UBound(arrayContenedor, 2) Then
+                                    ReDim Preserve arrayContenedor(UBound(arrayContenedor, 1), j)
+                                    ReDim Preserve arrayNombres(j)
                                 End If
                                 ' Values are stored by attribute position, not by name, so the
                                 ' addenda routines read columns 0, 1, 3, 4 and 5 according to the
@@ -95,6 +100,9 @@ Module modAddenda
                     End If
             End Select
         End While
+        Finally
+            reader.Close()
+        End Try
 
         xmlDocumento = Nothing
         Subtotales = Nothing
@@ -134,6 +142,7 @@ Module modAddenda
         xmlnode3 = xmlDocumento.LastChild.ChildNodes(1).Attributes.GetNamedItem("nombre")
         frmAddenda.lbNombreCliente.Text = CType(xmlnode3.Value, String)
 
+        ReDim arrayContenedor(Math.Max(10, xmlDocumento.GetElementsByTagName("cfdi:Concepto").Count - 1), 0)
         reader = New XmlTextReader(frmAddenda.txtAddenda.Text)
         reader.XmlResolver = Nothing
         i = 0
@@ -141,6 +150,7 @@ Module modAddenda
         'Aqui se declara el numero de lineas de conceptos
         conceptos = 0
         count = 1
+        Try
         While reader.Read
             Select Case reader.NodeType
                 Case XmlNodeType.Element
@@ -153,9 +163,12 @@ Module modAddenda
                                 frmAddenda.txtLectura.Text += " " + reader.Name + "=" + reader.Value
 
                                 If count >= 1 Then
-                                    ReDim Preserve arrayContenedor(10, count - 1)
+                                    ReDim Preserve arrayContenedor(UBound(arrayContenedor, 1), count - 1)
                                     ReDim Preserve arrayNombres(count - 1)
                                     count += 1
+                                ElseIf j > UBound(arrayContenedor, 2) Then
+                                    ReDim Preserve arrayContenedor(UBound(arrayContenedor, 1), j)
+                                    ReDim Preserve arrayNombres(j)
                                 End If
                                 arrayContenedor(i, j) = reader.Value
                                 arrayNombres(j) = reader.Name
@@ -179,6 +192,9 @@ Module modAddenda
                     End If
             End Select
         End While
+        Finally
+            reader.Close()
+        End Try
 
         xmlDocumento = Nothing
         Subtotales = Nothing
@@ -216,7 +232,7 @@ Module modAddenda
 
 
         Dim Items As XmlElement = xmlDocumento.CreateElement("Items")
-        Dim Item(10) As XmlElement
+        Dim Item(i) As XmlElement
         ' Items is not reset here and the loop starts from its current value. It must be 0 on
         ' entry, and after one run it equals i, so a second call adds no lines.
         While modAddenda.items <= i - 1
@@ -293,7 +309,7 @@ Module modAddenda
             recepcioNode.SetAttribute("idRecepcion", arrayRecepcion(items))
 
 
-            Dim itemNode(10) As XmlElement
+            Dim itemNode(items) As XmlElement
             itemNode(items) = xmlDocumento.CreateElement("Concepto")
             itemNode(items).SetAttribute("cantidad", arrayContenedor(items, 0))
             itemNode(items).SetAttribute("unidad", arrayContenedor(items, 1))
