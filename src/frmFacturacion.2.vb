@@ -294,6 +294,9 @@ Partial Public Class frmFacturacion
         ' controls. The array is 13 by 13, with indices 0 to 12.
         arrayDatosComplemento = Nothing
         arrayDatosComplemento = New String(12, 12) {}
+        For iQuitar As Integer = pnlControles.Controls.Count - 1 To 0 Step -1
+            pnlControles.Controls(iQuitar).Dispose()
+        Next
         pnlControles.Controls.Clear()
         dgvComplementos.Columns.Clear()
         contComplementos = 1

@@ -228,7 +228,7 @@ Module modComplementos
     Public Sub validar_ine()
         ' The process values and the committee values are checked in two separate chains.
         ' ctrlCboBox is whichever combo box raised the change, so only one chain matches. Every
-        ' match clears controls 2 to 6.
+        ' match clears controls 2 to 6, apart from the combo box that raised the change.
         If ctrlCboBox.Text = "Ordinario" Then
             ' Ordinario enables only the committee. Precampaña and Campaña enable entity, scope
             ' and entity accounting ID, and disable the committee.
@@ -305,7 +305,7 @@ Module modComplementos
                 If TypeOf (ctrl) Is ComboBox Or TypeOf (ctrl) Is TextBox Then
                     If ctrl.Name = 2 Then
                         ctrl.Enabled = True
-                        ctrl.Text = String.Empty
+                        If ctrl IsNot ctrlCboBox Then ctrl.Text = String.Empty
                     ElseIf ctrl.Name = 3 Then
                         ctrl.Enabled = True
                         ctrl.Text = String.Empty
@@ -326,7 +326,7 @@ Module modComplementos
                 If TypeOf (ctrl) Is ComboBox Or TypeOf (ctrl) Is TextBox Then
                     If ctrl.Name = 2 Then
                         ctrl.Enabled = True
-                        ctrl.Text = String.Empty
+                        If ctrl IsNot ctrlCboBox Then ctrl.Text = String.Empty
                     ElseIf ctrl.Name = 3 Then
                         ctrl.Enabled = False
                         ctrl.Text = String.Empty
@@ -484,13 +484,14 @@ Module modComplementos
                 nomComplemento.Receptor.FechaInicioRelLaboralSpecified = False
             End If
 
-            ' This conversion runs even when the start date is empty. CDate of an empty string
-            ' throws, and the Catch below then shows the message.
-            Dim nFechaNom As Date = CDate(modNomina.vInicioLabores)
+            ' This conversion runs only when a start date is recorded.
+            If modNomina.vInicioLabores <> String.Empty Then
+                Dim nFechaNom As Date = CDate(modNomina.vInicioLabores)
 
-            ' Seniority is written as a duration in whole weeks, counted from the labour start
-            ' date to now. For example, 100 days gives "P14W".
-            nomComplemento.Receptor.Antigüedad = "P" & DateDiff(DateInterval.Weekday, nFechaNom, Now(), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) & "W"
+                ' Seniority is written as a duration in whole weeks, counted from the labour start
+                ' date to now. For example, 100 days gives "P14W".
+                nomComplemento.Receptor.Antigüedad = "P" & DateDiff(DateInterval.Weekday, nFechaNom, Now(), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) & "W"
+            End If
 
             nomComplemento.Receptor.TipoContrato = modNomina.vTipoContrato
 
@@ -584,8 +585,8 @@ Module modComplementos
             Next
             'deducciones
             nomComplemento.Deducciones = New Profact.TimbraCFDI33.NominaDeducciones
-            ' There are 11 fixed deduction slots, and this array does not grow. A twelfth filled
-            ' deduction row throws, and the Catch reports it.
+            ' There are 11 deduction slots to begin with, and the array grows by one for each
+            ' filled deduction row past the eleventh.
             nomComplemento.Deducciones.Deduccion = New Profact.TimbraCFDI33.NominaDeduccionesDeduccion(10) {}
             If modNomina.totalImpuestosRetenidos <> 0 Then
                 nomComplemento.Deducciones.TotalImpuestosRetenidos = modNomina.totalImpuestosRetenidos
@@ -603,6 +604,9 @@ Module modComplementos
             Dim m As Integer = "1"
             For Each row As DataGridViewRow In frmNomina.dgvDeducciones.Rows
                 If row.Cells(0).Value <> vbEmpty Then
+                    If m - 1 > nomComplemento.Deducciones.Deduccion.GetUpperBound(0) Then
+                        ReDim Preserve nomComplemento.Deducciones.Deduccion(m - 1)
+                    End If
                     nomComplemento.Deducciones.Deduccion(m - 1) = New Profact.TimbraCFDI33.NominaDeduccionesDeduccion
 
                     ' Grid columns for deductions are: 0 SAT type, 1 concept, 2 key, 3 amount, 4 combo

@@ -227,6 +227,10 @@ Public Class FacturacionPruebas
         f.chkComplemento.Checked = True
         f.cboTipoComplemento.SelectedIndex = 22
         Dim campo = Function(n As Integer) f.pnlControles.Controls(n.ToString())
+        ' Ordinario opens the committee list, and the committee picked there stays.
+        CType(campo(1), ComboBox).SelectedIndex = 0
+        CType(campo(2), ComboBox).SelectedIndex = 0
+        Assert.Equal("Ejecutivo Nacional", campo(2).Text)
         CType(campo(1), ComboBox).SelectedIndex = 1
         CType(campo(4), ComboBox).SelectedIndex = 13
         CType(campo(5), ComboBox).SelectedIndex = 0
