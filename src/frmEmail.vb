@@ -312,7 +312,6 @@ Public Class frmEmail
         Try
             clienteSmtp.Send(msgM)
             MessageBox.Show("Mensaje enviado correctamente", "Exito!", MessageBoxButtons.OK)
-            clienteSmtp.Dispose()
 
             ' archivo_error and strProceso are both set before agregar_proceso runs, on success
             ' and on failure alike.
@@ -340,6 +339,10 @@ Public Class frmEmail
 
             strProceso = "Error de Envio de Correo: " & ex.ToString
             agregar_proceso()
+        Finally
+            ' Disposing the message closes the attachments' files.
+            msgM.Dispose()
+            clienteSmtp.Dispose()
         End Try
 
 
