@@ -1,4 +1,0 @@
-Partial Class frmNomina
-    Inherits System.Windows.Forms.Form
-
-End Class
