@@ -4,7 +4,7 @@ Imports System.Xml
 Imports Facturacion.My
 
 ''' <summary>
-''' Invoicing jobs (issue 6) driven from the main window's ribbon, with the test's own issuer
+''' Invoicing jobs driven from the main window's ribbon, with the test's own issuer
 ''' (20 assigned stamps, folios 7 and 3), branch, customer, contact and product rows.
 ''' </summary>
 Public Class FacturacionPruebas
