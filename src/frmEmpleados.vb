@@ -6,15 +6,15 @@ Public Class frmEmpleados
     ''' <summary>
     ''' Holds the last name selected in cboNombre, and it is public so other code can read it.
     ''' </summary>
-    Public cliente As String
+    Public empleadoSeleccionado As String
 
 
-    Private Sub frmCuentas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmEmpleados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Emitters load first because binding cboNombre raises its SelectedIndexChanged, which
         ' sets cboEmisor.Text for the first employee. That text only selects a matching entry once
         ' the emitter list is already bound.
         cargar_emisores()
-        cargar_clientes()
+        cargar_empleados()
         Me.Show()
         ' The direct children of pnlEmpleados are the three tab pages, so disabling them disables
         ' every field on them. cboNombre and the buttons sit outside the tab control and stay
@@ -25,7 +25,7 @@ Public Class frmEmpleados
         btnCancelar.Enabled = False
     End Sub
 
-    Private Sub cargar_clientes()
+    Private Sub cargar_empleados()
         Dim conn As New MySqlConnection
         Dim command As New MySqlCommand
         Dim DataAdapter As New MySqlDataAdapter
@@ -89,7 +89,7 @@ Public Class frmEmpleados
         End Try
     End Sub
 
-    Private Sub cboReferencia_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboNombre.SelectedIndexChanged
+    Private Sub cboNombre_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboNombre.SelectedIndexChanged
         Dim conn As New MySqlConnection
         Dim command As New MySqlCommand
         Dim DataAdapter As New MySqlDataAdapter
@@ -97,9 +97,7 @@ Public Class frmEmpleados
         Dim DataSet As New DataSet
         Dim sql As String
 
-        Dim NombreCliente As String
-        NombreCliente = cboNombre.Text.ToString
-        cliente = cboNombre.Text.ToString
+        empleadoSeleccionado = cboNombre.Text.ToString
         Try
             conn.ConnectionString = strconexion
             conn.Open()
@@ -107,7 +105,7 @@ Public Class frmEmpleados
 
             sql = "SELECT * FROM EMPLEADOS WHERE NOMBRE = @nombre"
             DataAdapter.SelectCommand = New MySqlCommand(sql, conn)
-            DataAdapter.SelectCommand.Parameters.AddWithValue("@nombre", NombreCliente)
+            DataAdapter.SelectCommand.Parameters.AddWithValue("@nombre", empleadoSeleccionado)
             DataAdapter.Fill(DataSet, "EMPLEADOS")
             ' When no row matches, such as a typed name not yet saved, the fields keep whatever
             ' they showed before.
@@ -212,7 +210,7 @@ Public Class frmEmpleados
 
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
 
-        GuardarCuentas()
+        GuardarEmpleado()
         ' These three boxes are disabled only after a successful save, which turns Save off.
         If Not btnGuardar.Enabled Then
             txtRfc.Enabled = False
@@ -221,7 +219,7 @@ Public Class frmEmpleados
         End If
     End Sub
 
-    Private Sub GuardarCuentas()
+    Private Sub GuardarEmpleado()
         Dim conn As New MySqlConnection
         Dim command As New MySqlCommand
         Dim DataAdapter As New MySqlDataAdapter
@@ -305,7 +303,7 @@ Public Class frmEmpleados
 
                         ' Rebinding the name list also reloads the first employee into the fields
                         ' and disables Save and Update.
-                        cargar_clientes()
+                        cargar_empleados()
                     Else
                         MsgBox("Introduce Referencia de Cliente Y Nombre", MsgBoxStyle.Critical, "Alerta")
                         ' Exit Sub inside Try still runs Finally, so the connection is closed on
@@ -420,7 +418,7 @@ Public Class frmEmpleados
             command.Parameters.AddWithValue("@clave_entidad", CStr(cboClaveEntidad.SelectedIndex))
 
 
-            command.Parameters.AddWithValue("@nombre_anterior", cliente)
+            command.Parameters.AddWithValue("@nombre_anterior", empleadoSeleccionado)
             Dim rowsUpdated As Integer = command.ExecuteNonQuery()
 
             conn.Close()
@@ -433,7 +431,7 @@ Public Class frmEmpleados
             btnCancelar.Enabled = False
             btnNuevo.Enabled = True
             btnModificar.Enabled = True
-            cargar_clientes()
+            cargar_empleados()
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
@@ -445,7 +443,7 @@ Public Class frmEmpleados
     End Sub
 
     ''' <summary>
-    ''' Field values are not reset directly here. cargar_clientes rebinds cboNombre, which reloads
+    ''' Field values are not reset directly here. cargar_empleados rebinds cboNombre, which reloads
     ''' the first employee's record into the fields.
     ''' </summary>
     Private Sub btnCancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click
@@ -458,7 +456,7 @@ Public Class frmEmpleados
         btnNuevo.Enabled = True
         btnModificar.Enabled = True
 
-        cargar_clientes()
+        cargar_empleados()
     End Sub
 
     ''' <summary>
