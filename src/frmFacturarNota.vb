@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 
 Public Class frmFacturarNota
 
-    Private Sub TextBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCode_Barras.KeyDown
+    Private Sub txtCode_Barras_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCode_Barras.KeyDown
         If e.KeyCode = Keys.Enter Then busqueda_producto()
     End Sub
 
