@@ -4,7 +4,7 @@ Imports System.Xml
 Imports Facturacion.My
 
 ''' <summary>
-''' Invoicing jobs (issue 6) driven from the main window's ribbon, with the test's own issuer
+''' Invoicing jobs driven from the main window's ribbon, with the test's own issuer
 ''' (20 assigned stamps, folios 7 and 3), branch, customer, contact and product rows.
 ''' </summary>
 Public Class FacturacionPruebas
@@ -197,6 +197,10 @@ Public Class FacturacionPruebas
         Dim f = FacturaLista()
         f.txtComentario.Text = "Pendiente"
         f.chkIsrRetenido.Checked = True
+        For k = 1 To 11 ' twelve concepts in all
+            AgregarConcepto(f, "1", "Extra", "0")
+        Next
+        f.tabFacturacion.SelectedIndex = 4
         Clic(mdi.btnBorrador)
         Dim borrador = Directory.GetFiles(Path.Combine(Datos, "TALVEBEX", "Borradores"), "Borrador_" & clienteNombre & "_*.xml").Single()
         Cerrar()
@@ -206,6 +210,7 @@ Public Class FacturacionPruebas
         NomArchivo = Path.GetFileNameWithoutExtension(borrador)
         f.extraerXml_Borrador(borrador)
         f.tabFacturacion.SelectedIndex = 1
+        Assert.Equal(12, f.dgvConceptos.RowCount)
         Assert.Equal({"2", "PIEZA", " Servicio", "$500.00", "$1,000.00"}, f.dgvConceptos.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value.ToString()))
         Assert.Equal({empresa, rfcEmisor, clienteNombre, "XAXX010101000", "Pendiente", "ingreso"}, {f.cboNombre.Text, f.txtRfc.Text, f.cboNombreReceptor.Text, f.txtRfcReceptor.Text, f.txtComentario.Text, f.cboTipoComprobante.Text})
         Assert.True(f.chkIsrRetenido.Checked)
@@ -222,6 +227,10 @@ Public Class FacturacionPruebas
         f.chkComplemento.Checked = True
         f.cboTipoComplemento.SelectedIndex = 22
         Dim campo = Function(n As Integer) f.pnlControles.Controls(n.ToString())
+        ' Ordinario opens the committee list, and the committee picked there stays.
+        CType(campo(1), ComboBox).SelectedIndex = 0
+        CType(campo(2), ComboBox).SelectedIndex = 0
+        Assert.Equal("Ejecutivo Nacional", campo(2).Text)
         CType(campo(1), ComboBox).SelectedIndex = 1
         CType(campo(4), ComboBox).SelectedIndex = 13
         CType(campo(5), ComboBox).SelectedIndex = 0
