@@ -315,6 +315,7 @@ Partial Public Class frmFacturacion
         my_new_xml_document = New System.Xml.XmlDocument()
         my_new_xml_document.Load(path)
         Dim filasConceptos As Integer = my_new_xml_document.GetElementsByTagName("cfdi:Concepto").Count - 1
+        ReDim arrayContenedor(filasConceptos, 0)
 
         i = 0
         j = 0
@@ -330,11 +331,7 @@ Partial Public Class frmFacturacion
                                     ' ReDim Preserve may only resize the last dimension, so rows
                                     ' are sized once to the draft's concept count. Only
                                     ' the columns grow, one per attribute of the first concept.
-                                    If count = 1 Then
-                                        ReDim arrayContenedor(filasConceptos, 0)
-                                    Else
-                                        ReDim Preserve arrayContenedor(filasConceptos, count - 1)
-                                    End If
+                                    ReDim Preserve arrayContenedor(filasConceptos, count - 1)
                                     ReDim Preserve arrayNombres(count - 1)
                                     count = count + 1
                                 End If
