@@ -14,7 +14,7 @@ USE facturacion;
 
 -- Users. loginFacturacion (SELECT by Usuarios + Contraseña; reads TERMINAL, EMISOR, SUCURSAL),
 -- frmUsuarios (list, insert, delete, password change). TERMINAL: CENTRAL | SUCURSAL | GENERAL.
--- The password is compared in SQL, so its column is case- and accent-sensitive.
+-- The password's hash is compared in SQL, so its column is case-sensitive.
 CREATE TABLE IF NOT EXISTS USUARIOS (
   ID            INT AUTO_INCREMENT PRIMARY KEY,
   Usuarios      VARCHAR(100) NOT NULL DEFAULT '',
@@ -123,7 +123,7 @@ CREATE TABLE IF NOT EXISTS DIRECTORIO (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- Products. frmCatalogo (CRUD, ESTADO '1' active / '0' inactive), frmInventario (CANTIDAD
--- compared with BETWEEN, < MIN, < MAX; UPDATE CANTIDAD by COD_BARRAS), frmPuntoVenta (by
+-- compared with BETWEEN, < MIN, < MAX; UPDATE CANTIDAD by CODIGO), frmPuntoVenta (by
 -- COD_BARRAS / DESCRIPCION; stock may go negative), frmRequisicion, frmFacturacion
 -- (DESCRIPCION, CODIGO, PRECIOV). PRECIOU = cost, PRECIOV = sale price before IVA.
 CREATE TABLE IF NOT EXISTS CATALOGO (
@@ -266,9 +266,10 @@ CREATE TABLE IF NOT EXISTS SUBSIDIO_EMPLEO (
 
 -- Seeds ------------------------------------------------------------------------------------
 
--- The first user, terminal GENERAL (may open frmUsuarios), no issuer or branch yet.
+-- The first user, terminal GENERAL (may open frmUsuarios), no issuer or branch yet. Password
+-- admin, stored as modFacturacion.hashContraseña gives it.
 INSERT IGNORE INTO USUARIOS (Usuarios, `Contraseña`, TERMINAL, EMISOR, SUCURSAL)
-VALUES ('admin', 'admin', 'GENERAL', '', '');
+VALUES ('admin', 'eyBmss5aMrt9MaPvX8IkZOd4bhLTaOsEN6CU066Ph1A=', 'GENERAL', '', '');
 
 -- The counters row that frmRequisicion and frmPuntoVenta read and update (WHERE ID = '1').
 INSERT IGNORE INTO REQUISICION (ID, NO_REQ, NO_FOLIO) VALUES (1, 1, 1);

@@ -7,8 +7,8 @@ Imports MySql.Data.MySqlClient
 Public Class frmCatalogo
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
         ' The minimum must be strictly below the maximum, so 5 and 5 is rejected the same as 8 and
-        ' 3. CInt runs before GuardarProducto's Try block.
-        If CInt(txtMinimo.Text) < CInt(txtMaximo.Text) Then
+        ' 3. Val reads empty or non-numeric text as 0.
+        If Val(txtMinimo.Text) < Val(txtMaximo.Text) Then
             GuardarProducto()
         Else
             MsgBox("No puede ser mayor el valor Minimo que el Maximo", MsgBoxStyle.Critical, "Valores")
@@ -270,7 +270,7 @@ Public Class frmCatalogo
     End Sub
 
     Private Sub btnActualizar_Click(sender As Object, e As EventArgs) Handles btnActualizar.Click
-        If CInt(txtMinimo.Text) < CInt(txtMaximo.Text) Then
+        If Val(txtMinimo.Text) < Val(txtMaximo.Text) Then
             actualizar_producto()
         Else
             MsgBox("No puede ser mayor el valor Minimo que el Maximo", MsgBoxStyle.Critical, "Valores")

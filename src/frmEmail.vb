@@ -42,7 +42,8 @@ Public Class frmEmail
         End If
 
         ' cargarEmisor looks up by rfc and cargarCorreos by cliente. When a lookup finds no row,
-        ' the module values keep whatever they held before.
+        ' the module values keep whatever they held before, but for the addresses of another
+        ' client, which cargarCorreos clears first.
         cargarEmisor()
         cargarCorreos()
         txtPara.Text = email1
@@ -74,6 +75,9 @@ Public Class frmEmail
         Dim sqlDbdataAdapter As New MySqlDataAdapter
         Dim sqldatatable As New DataTable
         Dim sqlDbDataSet As New DataSet
+        ' A payroll receipt keeps email1, the employee's address that frmNomina loaded.
+        If Not factura.Contains("Nomina") Then email1 = String.Empty
+        email2 = String.Empty
 
         Try
 

@@ -244,7 +244,7 @@ Public Class frmInventario
                 ' Example: 12 in stock plus 3 pieces gives a TOTAL of 15.
                 TOTAL = STOCK + PIEZAS
 
-                GuardarMovimiento()
+                If Not GuardarMovimiento() Then Exit Sub
                 actualizar_CANTIDAD()
 
 
@@ -266,10 +266,9 @@ Public Class frmInventario
                     Else
 
                         ' GuardarMovimiento does not read TOTAL, so recording the movement first
-                        ' is harmless; TOTAL only has to be set before actualizar_CANTIDAD. Each
-                        ' call opens its own connection, so a failed update leaves the movement
-                        ' row in place.
-                        GuardarMovimiento()
+                        ' is harmless; TOTAL only has to be set before actualizar_CANTIDAD. A
+                        ' movement that is not stored leaves the stock as it is.
+                        If Not GuardarMovimiento() Then Exit Sub
 
                         TOTAL = STOCK - PIEZAS
 
@@ -287,7 +286,7 @@ Public Class frmInventario
                 ' A return adds pieces back the same way an entry does.
                 TOTAL = STOCK + PIEZAS
 
-                GuardarMovimiento()
+                If Not GuardarMovimiento() Then Exit Sub
                 actualizar_CANTIDAD()
 
                 'TRASPASO
@@ -304,7 +303,7 @@ Public Class frmInventario
                         MsgBox("No Hay Ese Numero de Piezas en Stock, Retira menos o Solicita mas Stock", MsgBoxStyle.Critical, "Error")
                     Else
 
-                        GuardarMovimiento()
+                        If Not GuardarMovimiento() Then Exit Sub
 
                         ' A transfer removes pieces the same way an exit does, after the same zero
                         ' and shortage checks.
@@ -335,22 +334,21 @@ Public Class frmInventario
         Try
             cnn.ConnectionString = strconexion
             Dim r As Integer
-            ' The row is matched on COD_BARRAS taken from txtCode_Barras, so whichever lookup
-            ' loaded the product must have filled that box. Every row sharing the barcode receives
-            ' the same quantity.
-            Dim update As String = "UPDATE CATALOGO SET CANTIDAD = (@total) WHERE COD_BARRAS = (@cod_barras) "
+            ' The row is matched on CODIGO taken from txtCodigo, which every lookup fills, so a
+            ' product with no barcode changes alone.
+            Dim update As String = "UPDATE CATALOGO SET CANTIDAD = (@total) WHERE CODIGO = (@codigo) "
             cnn.Open()
 
             cmd = New MySqlCommand(update, cnn)
             ' TOTAL is sent as text, and MySQL converts it for the column.
             cmd.Parameters.AddWithValue("@total", CStr(TOTAL))
-            cmd.Parameters.AddWithValue("@cod_barras", txtCode_Barras.Text)
+            cmd.Parameters.AddWithValue("@codigo", txtCodigo.Text)
             r = cmd.ExecuteNonQuery
 
 
-            ' This runs while the update connection is still open; busqueda_producto opens its own
-            ' connection and reloads txtCantidad from the catalog by barcode.
-            busqueda_producto()
+            ' This runs while the update connection is still open; busqueda_producto_Codigo opens
+            ' its own connection and reloads txtCantidad from the catalog by code.
+            busqueda_producto_Codigo()
             ' Leaves "0" in the box rather than clearing it.
             txtPiezas.Text = 0
         Catch ex As Exception
@@ -363,7 +361,10 @@ Public Class frmInventario
 
     'GUARDAR EL MOVIMIENTO DANDO PIEZAS DE ENTRADA O SALIDA
 
-    Private Sub GuardarMovimiento()
+    ''' <summary>
+    ''' True once the movement is stored; the callers change the stock only then.
+    ''' </summary>
+    Private Function GuardarMovimiento() As Boolean
 
         Dim cnn As New MySqlConnection
         Dim cmd As New MySqlCommand
@@ -395,14 +396,14 @@ Public Class frmInventario
             cmd.Parameters.AddWithValue("@cod_barras", txtCode_Barras.Text)
             cmd.ExecuteNonQuery()
             MsgBox("Movimiento guardado", MsgBoxStyle.Information, "Movimiento")
-
+            Return True
         Catch ex As Exception
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
             If cnn.State = ConnectionState.Open Then cnn.Close()
         End Try
 
-    End Sub
+    End Function
 
     'BOTON ACTUALIZAR
     Private Sub btnActualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActualizar.Click

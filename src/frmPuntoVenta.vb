@@ -191,12 +191,12 @@ vsalir:
     ''' <summary>
     ''' The order matters. The PDF, the movements and the stock update all read the grid, and the
     ''' first two also read the current folio, so the folio is advanced after they run and the grid
-    ''' is cleared last. An exception thrown by GeneraPDF leaves this handler before any movement is
-    ''' saved or stock is changed.
+    ''' is cleared last. An exception thrown by GeneraPDF, or movements that could not be saved,
+    ''' leave this handler before the folio or the stock is changed.
     ''' </summary>
     Private Sub txtCobrar_Click(sender As Object, e As EventArgs) Handles txtCobrar.Click
         GeneraPDF()
-        GuardarMovimiento()
+        If Not GuardarMovimiento() Then Exit Sub
         actualizar_numeroFolio()
         actualizar_CANTIDAD()
 
@@ -212,9 +212,9 @@ vsalir:
 
     ''' <summary>
     ''' Inserts one SALIDA row per grid line, all stamped with the folio still shown on screen. Rows
-    ''' inserted before a failure remain.
+    ''' inserted before a failure remain. True once every row is stored.
     ''' </summary>
-    Private Sub GuardarMovimiento()
+    Private Function GuardarMovimiento() As Boolean
         Dim conn As New MySqlConnection
         Dim comand As New MySqlCommand
         Dim adapter As New MySqlDataAdapter
@@ -243,13 +243,13 @@ vsalir:
             Next fila
 
             MsgBox("Movimiento guardado", vbInformation, "Movimiento")
-
+            Return True
         Catch ex As Exception
             MsgBox("Error" & ex.Message, vbCritical, "Error")
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Adds one to the folio on screen and stores it in the counter row. Non-numeric text in
@@ -571,8 +571,8 @@ vsalir:
 
 
     ''' <summary>
-    ''' VAT is always 16% of the amount, e.g. 100 gives 16, and the total is 116 when the box is
-    ''' checked. When it is unchecked, the total equals the amount.
+    ''' VAT is 16% of the amount, e.g. 100 gives 16, and the total is 116 when the box is checked.
+    ''' When it is unchecked, VAT shows 0 and the total equals the amount.
     ''' </summary>
     Private Sub txtImporte_TextChanged(sender As Object, e As EventArgs) Handles txtImporte.TextChanged
         vIVA = (CDbl(txtImporte.Text * 0.16))
@@ -580,7 +580,7 @@ vsalir:
             txtIva.Text = vIVA
             txtTotal.Text = CDbl(txtImporte.Text) + vIVA
         Else
-            txtIva.Text = vIVA
+            txtIva.Text = 0
             txtTotal.Text = CDbl(txtImporte.Text)
         End If
     End Sub

@@ -117,7 +117,7 @@ Public Class frmRequisicion
                     Dim maximo As Integer = CInt(dst.Tables("CATALOGO").Rows(0).Item("MAX").ToString.Trim) - CInt(dst.Tables("CATALOGO").Rows(0).Item("CANTIDAD").ToString.Trim)
                     ' Computed before the sign check, so it can be negative, but it is only used
                     ' when maximo is positive; price 15 and 38 units give 570.
-                    Dim subtotal As New Decimal(CDec(dst.Tables("CATALOGO").Rows(0).Item("PRECIOU").ToString.Trim) * maximo)
+                    Dim subtotal As Decimal = CDec(dst.Tables("CATALOGO").Rows(0).Item("PRECIOU").ToString.Trim) * maximo
                     ' At or over the maximum the product is still added, with quantity and total
                     ' 0, so the user can type a quantity by hand.
                     If maximo <= 0 Then
@@ -242,8 +242,8 @@ Public Class frmRequisicion
                 cb.SetColorFill(BaseColor.BLACK)
 
                 Dim num As Integer = "1"
-                ' Rows go 14 points apart from 600 down; a row is written while altura is above
-                ' 50, so the first page holds 40 rows.
+                ' Rows go 14 points apart from 600 down, below the header, on every page; a row is
+                ' written while altura is above 50, so a page holds 40 rows.
                 Dim altura As Integer = "600"
                 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                 bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont
@@ -259,7 +259,7 @@ Public Class frmRequisicion
                             ' a fresh content state.
                             cb.EndText()
                             doc.NewPage()
-                            altura = 750
+                            altura = 600
                             cb.BeginText()
                             cb.SetColorFill(BaseColor.BLACK)
                             cb.SetFontAndSize(bf, 8)
@@ -362,14 +362,14 @@ Public Class frmRequisicion
             ' Only the first row with that company name is used.
             If dstEmisores.Tables("EMISORES").DefaultView.Count > 0 Then
                 If File.Exists(dstEmisores.Tables("EMISORES").Rows(0).Item("LOGO").ToString.Trim) Then
-                    ' rutaLogo is set only when the file exists. If it is missing, the previous
-                    ' issuer's path is kept, and the PDF header needs a valid path to load the
-                    ' logo.
+                    ' rutaLogo is set only when the file exists. If it is missing, it is cleared,
+                    ' and the PDF header goes without a logo.
                     ptrEmisorLogo.Image = New Bitmap(dstEmisores.Tables("EMISORES").Rows(0).Item("LOGO").ToString.Trim)
                     rutaLogo = dstEmisores.Tables("EMISORES").Rows(0).Item("LOGO").ToString.Trim
                 Else
                     MsgBox("El Logo no Se encuentra en el equipo", MsgBoxStyle.Information, "Archivo")
                     ptrEmisorLogo.Image = Nothing
+                    rutaLogo = String.Empty
                 End If
             End If
         Catch ex As Exception
@@ -462,12 +462,14 @@ Public Class frmRequisicion
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             Dim imagenCabecera As iTextSharp.text.Image
             '' Colocamos la imagen en la parte superior
-            imagenCabecera = iTextSharp.text.Image.GetInstance(rutaLogo)
-            ' The logo is scaled to fit 200 x 57 points with its lower left corner at (50, 720),
-            ' at the top edge of the header box.
-            imagenCabecera.SetAbsolutePosition(50, 720)
-            imagenCabecera.ScaleToFit(200, 57)
-            document.Add(imagenCabecera)
+            If File.Exists(rutaLogo) Then
+                imagenCabecera = iTextSharp.text.Image.GetInstance(rutaLogo)
+                ' The logo is scaled to fit 200 x 57 points with its lower left corner at (50,
+                ' 720), at the top edge of the header box.
+                imagenCabecera.SetAbsolutePosition(50, 720)
+                imagenCabecera.ScaleToFit(200, 57)
+                document.Add(imagenCabecera)
+            End If
         End Sub
     End Class
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''

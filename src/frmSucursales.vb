@@ -298,10 +298,17 @@ Public Class frmSucursales
 
                 ' The WHERE uses txtId, which only cboNombre_SelectedIndexChanged fills. The row
                 ' changed is the last one selected, even if the name was retyped, and NOMBRE
-                ' itself can be renamed here.
+                ' itself can be renamed here, but not to the name of another branch.
                 Dim NCadena As String = "UPDATE SUCURSALES SET NOMBRE =(@NOMBRE), CALLE =(@CALLE), CP =(@CP), COLONIA =(@COLONIA), ESTADO =(@ESTADO), MUNICIPIO =(@MUNICIPIO), NOEXT =(@NOEXT), PAIS =(@PAIS), NOINT =(@NOINT), EMISOR =(@EMISOR), SERIE =(@SERIE), FOLIO_INGRESO =(@FOLIO_INGRESO), FOLIO_EGRESO =(@FOLIO_EGRESO) WHERE ID = (@ID) "
 
                 NConexion.Open()
+                NComando = New MySqlCommand("SELECT COUNT(*) FROM SUCURSALES WHERE NOMBRE = @NOMBRE AND ID <> @ID", NConexion)
+                NComando.Parameters.AddWithValue("@NOMBRE", cboNombre.Text)
+                NComando.Parameters.AddWithValue("@ID", txtId.Text)
+                If CInt(NComando.ExecuteScalar()) > 0 Then
+                    MsgBox("Ya Existe el Registro", MsgBoxStyle.Critical, "Modificar Sucursal")
+                    Exit Sub
+                End If
 
                 NComando = New MySqlCommand(NCadena, NConexion)
                 NComando.Parameters.AddWithValue("@NOMBRE", cboNombre.Text)
@@ -322,6 +329,10 @@ Public Class frmSucursales
 
                 Dim NFilasAfectadas As Integer
                 NFilasAfectadas = NComando.ExecuteNonQuery
+                If NFilasAfectadas = 0 Then
+                    MsgBox("No se encontró el registro a modificar", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Alerta")
+                    Exit Sub
+                End If
 
                 btnActualizar.Enabled = False
                 btnGuardar.Enabled = False

@@ -57,7 +57,7 @@ Public Class frmUsuarios
                     Dim _resp = MessageBox.Show("Guardar Usuario", "Guardar", MessageBoxButtons.YesNo)
                     If _resp = Windows.Forms.DialogResult.Yes Then
                         cmd.CommandText = "INSERT INTO USUARIOS (Usuarios,Contraseña,TERMINAL,EMISOR,SUCURSAL)VALUES(@usuario,@contrasena,@terminal,@emisor,@sucursal)"
-                        cmd.Parameters.AddWithValue("@contrasena", txtContraseña.Text)
+                        cmd.Parameters.AddWithValue("@contrasena", hashContraseña(cboUsuario.Text, txtContraseña.Text))
                         cmd.Parameters.AddWithValue("@terminal", cboTerminal.Text)
                         cmd.Parameters.AddWithValue("@emisor", cboEmisor.Text)
                         cmd.Parameters.AddWithValue("@sucursal", cboSucursal.Text)
@@ -143,7 +143,7 @@ Public Class frmUsuarios
                     cnn.ConnectionString = strconexion
                     cnn.Open()
                     cmd = New MySqlCommand(sql, cnn)
-                    cmd.Parameters.AddWithValue("@contrasena", txtContraseña.Text)
+                    cmd.Parameters.AddWithValue("@contrasena", hashContraseña(cboUsuario.Text, txtContraseña.Text))
                     cmd.Parameters.AddWithValue("@usuario", cboUsuario.Text)
                     cmd.ExecuteNonQuery()
                     MsgBox("Usuario Modificado", vbInformation, "Aviso")

@@ -35,7 +35,7 @@ Public Class loginFacturacion
             connection.ConnectionString = strconexion
             command.CommandText = "SELECT * FROM USUARIOS WHERE Usuarios=@usuario AND Contraseña=@contrasena;"
             command.Parameters.AddWithValue("@usuario", UsernameTextBox.Text)
-            command.Parameters.AddWithValue("@contrasena", PasswordTextBox.Text)
+            command.Parameters.AddWithValue("@contrasena", hashContraseña(UsernameTextBox.Text, PasswordTextBox.Text))
             connection.Open()
             command.Connection = connection
             da.SelectCommand = command

@@ -167,6 +167,17 @@ Module modFacturacion
     Public confEstado As Integer
     Public contAvisoTimbres As Integer
     ''' <summary>
+    ''' The stored form of a password: PBKDF2 (RFC 2898) salted with the user name in capitals, in
+    ''' Base64. The login compares it in its query, so one name and password always give one text.
+    ''' </summary>
+    Public Function hashContraseña(usuario As String, contraseña As String) As String
+        Dim sal As Byte() = System.Security.Cryptography.SHA256.Create().ComputeHash(Encoding.UTF8.GetBytes(usuario.Trim.ToUpperInvariant))
+        Using pbkdf2 As New System.Security.Cryptography.Rfc2898DeriveBytes(contraseña, sal, 10000)
+            Return Convert.ToBase64String(pbkdf2.GetBytes(32))
+        End Using
+    End Function
+
+    ''' <summary>
     ''' Creates or empties the step log, whose name is archivo_error with ".xml" changed to ".txt".
     ''' It must run before agregar_proceso, which writes only when this file exists.
     ''' </summary>
@@ -227,9 +238,9 @@ Module modFacturacion
 
         generarXml()
 
-        ' bolError must be False on entry. In this module only timbrar sets it, and it stays True
-        ' until the caller clears it. Errors inside incrementarContador and guardarFactura are
-        ' shown by their own handlers and do not stop the later steps.
+        ' bolError must be False on entry. In this module only generarXml and timbrar set it, and
+        ' it stays True until the caller clears it. Errors inside incrementarContador and
+        ' guardarFactura are shown by their own handlers and do not stop the later steps.
         If bolError = False Then timbrar()
 
         If bolError = False Then incrementarContador()
@@ -1031,8 +1042,8 @@ Module modFacturacion
                 impuestos.Retenciones = retenidos
             End If
             ' timbrar sends comprobante2, so anything that has to be stamped must be on it by the
-            ' time timbrar runs. A failure earlier in this Sub leaves comprobante2 from the
-            ' previous build.
+            ' time timbrar runs. A failure in this Sub sets bolError, so the stamping steps do not
+            ' send comprobante2 from the previous build.
             comprobante2 = comprobante1
             If bolComplemento = True Then
                 If vTipoComplemento = 22 Then
@@ -1043,7 +1054,7 @@ Module modFacturacion
                 complemento_nomina()
             End If
         Catch ex As Exception
-
+            bolError = True
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
 

@@ -76,11 +76,13 @@ Public Class AdministracionPruebas
         f.btnGuardar.PerformClick()
         Dim fila = Consulta("SELECT TERMINAL, EMISOR, SUCURSAL FROM USUARIOS WHERE Usuarios = @p0", Usuario).Rows(0)
         Assert.Equal({"SUCURSAL", Emisor, Sucursal}, fila.ItemArray)
+        Assert.NotEqual("uno", Consulta("SELECT `Contraseña` FROM USUARIOS WHERE Usuarios = @p0", Usuario).Rows(0)(0))
 
         Elegir(f.cboUsuario, Usuario)
         f.txtContraseña.Text = "dos"
         f.txtConfirmar.Text = "dos"
         f.btnCambiarContraseña.PerformClick()
+        Assert.NotEqual("dos", Consulta("SELECT `Contraseña` FROM USUARIOS WHERE Usuarios = @p0", Usuario).Rows(0)(0))
         Cerrar()
 
         mdi = IniciarSesion(Usuario, "dos")
@@ -127,6 +129,26 @@ Public Class AdministracionPruebas
         f.btnActualizar.PerformClick()
         Dim fila = Consulta("SELECT EMISOR, SERIE, FOLIO_INGRESO, FOLIO_EGRESO FROM SUCURSALES WHERE NOMBRE = @p0", Sucursal).Rows(0)
         Assert.Equal({Emisor, "ADMP", "50", "7"}, fila.ItemArray)
+
+        ' After Nuevo no row is selected, and another branch's name is taken: neither changes a row.
+        f.btnNuevo.PerformClick()
+        f.btnModificar.PerformClick()
+        f.cboNombre.Text = Sucursal & " B"
+        f.txtPais.Text = "MX"
+        Elegir(f.cboEmisor, Emisor)
+        f.txtSerie.Text = "B"
+        f.txtFolioIngreso.Text = "1"
+        f.txtFolioEgreso.Text = "1"
+        f.btnActualizar.PerformClick()
+        Assert.Contains("Alerta | No se encontró el registro a modificar", Mensajes)
+        f.btnCancelar.PerformClick()
+        Ejecutar("INSERT INTO SUCURSALES (NOMBRE, EMISOR, SERIE, PAIS) VALUES (@p0, @p1, 'B', 'MX')", Sucursal & " B", Emisor)
+        Elegir(f.cboNombre, Sucursal)
+        f.btnModificar.PerformClick()
+        f.cboNombre.Text = Sucursal & " B"
+        f.btnActualizar.PerformClick()
+        Assert.Contains("Modificar Sucursal | Ya Existe el Registro", Mensajes)
+        Assert.Equal({1, 1}, {Sucursal, Sucursal & " B"}.Select(Function(n) Consulta("SELECT ID FROM SUCURSALES WHERE NOMBRE = @p0", n).Rows.Count))
 
         Clic(mdi.btnNuevaFactura)
         Dim fa = MyProject.Forms.frmFacturacion

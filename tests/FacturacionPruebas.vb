@@ -165,6 +165,18 @@ Public Class FacturacionPruebas
         Assert.Equal("19", Emisor("TIMBRES_ASIGNADOS"))
         Dim correo = Application.OpenForms.OfType(Of frmEmail).Single()
         Assert.Equal({"cliente@ejemplo.example", rfcEmisor}, {correo.txtPara.Text, correo.txtEmisor.Text})
+
+        ' A quantity edited to text in the next invoice stops its stamping: nothing is stamped anew.
+        correo.Close()
+        MyProject.Forms.frmFacturacion.Close()
+        Dim f = Abrir()
+        ElegirEmisorYCliente(f)
+        AgregarConcepto(f, "1", "Otro", "10")
+        f.dgvConceptos.Rows(0).Cells(0).Value = "uno"
+        f.tabFacturacion.SelectedIndex = 4
+        Clic(mdi.btnGenerar)
+        Assert.False(File.Exists(Path.Combine(Me.Carpeta("FACTURA_F9"), "FACTURA_F9.xml")))
+        Assert.Equal("8", Emisor("FOLIO_INGRESO"))
     End Sub
 
     <Fact>

@@ -208,6 +208,13 @@ Public Class HistorialPruebas
         Clic(mdi.btnEnviarEmail)
         EsperarMensaje("Error | Error:")
         Assert.Empty(Smtp.Mensajes)
+
+        ' A customer with no account row gets no address of the one before.
+        MyProject.Forms.frmEmail.Close()
+        Ejecutar("INSERT INTO FACTURACION (CLIENTE, RFC, FACTURA, ESTADO, FECHA) VALUES ('PRUEBA9 SIN CUENTA', @p0, @p2, 'ACTIVA', @p1)", RfcEmisor, Format(Now, "dd/MM/yyyy"), "FACTURA_" & Marca & "6")
+        Historial(mdi, "FACTURA_" & Marca & "6")
+        Clic(mdi.btnEmail)
+        Assert.Equal({"", ""}, {MyProject.Forms.frmEmail.txtPara.Text, MyProject.Forms.frmEmail.txtCc.Text})
     End Sub
 
     <Fact>

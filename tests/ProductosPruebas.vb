@@ -121,6 +121,14 @@ Public Class ProductosPruebas
         f.txtPrecio.Text = "10.50"
         f.txtPrecioVenta.Text = "15.75"
         ElegirArchivo(f.OpenFileDialog1, foto, Sub() Clic(f.txtImagen))
+        ' Empty minimum and maximum are refused, on saving as on updating.
+        f.txtMinimo.Text = ""
+        f.txtMaximo.Text = ""
+        f.btnGuardar.PerformClick()
+        Assert.Contains("Valores | No puede ser mayor el valor Minimo que el Maximo", Mensajes)
+        Assert.Equal(0, Consulta("SELECT * FROM CATALOGO WHERE CODIGO = @p0", "C" & marca).Rows.Count)
+        f.txtMinimo.Text = "0"
+        f.txtMaximo.Text = "10"
         f.btnGuardar.PerformClick()
         Esperar()
 
@@ -141,6 +149,13 @@ Public Class ProductosPruebas
         Assert.NotNull(f.ptrProducto.Image)
 
         f.btnModificar.PerformClick()
+        f.txtMinimo.Text = ""
+        f.txtMaximo.Text = ""
+        Mensajes.Clear()
+        f.btnActualizar.PerformClick()
+        Assert.Equal({"Valores | No puede ser mayor el valor Minimo que el Maximo"}, Mensajes)
+        f.txtMinimo.Text = "0"
+        f.txtMaximo.Text = "10"
         f.txtPrecioVenta.Text = "16.25"
         f.btnActualizar.PerformClick()
         Esperar()
@@ -235,6 +250,23 @@ Public Class ProductosPruebas
         Assert.Contains(Mensajes, Function(m) m.EndsWith("| No Hay Ese Numero de Piezas en Stock, Retira menos o Solicita mas Stock"))
         Assert.Equal(8, Cantidad("I"))
         Assert.Equal(1, Consulta("SELECT * FROM MOV_ALMACEN WHERE COD_BARRAS = @p0", Barras("I")).Rows.Count)
+
+        ' A movement that is not stored (its description is too long) leaves the stock as it is.
+        f.cboTipoMovimiento.Text = "ENTRADA"
+        f.txtPiezas.Text = "2"
+        f.txtDescripcionMovimiento.Text = New String("x"c, 300)
+        f.btnEntrada.PerformClick()
+        Esperar()
+        Assert.Equal(8, Cantidad("I"))
+
+        ' Of two products with no barcode, the one loaded by its code alone receives the entry.
+        Ejecutar("INSERT INTO CATALOGO (CODIGO,DESCRIPCION,COD_BARRAS,CANTIDAD,MIN,MAX) VALUES (@p0,@p0,'',2,0,10), (@p1,@p1,'',5,0,10)", "J" & marca, "K" & marca)
+        f.txtCodigo.Text = "J" & marca
+        Enter(f.txtCodigo)
+        f.txtDescripcionMovimiento.Text = "sin codigo de barras"
+        f.btnEntrada.PerformClick()
+        Esperar()
+        Assert.Equal({4, 5}, {"J", "K"}.Select(Function(c) CInt(Consulta("SELECT CANTIDAD FROM CATALOGO WHERE CODIGO = @p0", c & marca).Rows(0)(0))))
     End Sub
 
     <Fact>
@@ -327,6 +359,35 @@ Public Class ProductosPruebas
     End Sub
 
     <Fact>
+    Public Sub RequisicionDeDosPaginasConCentavosYSinLogo()
+        Dim empresa = Emisor()
+        Ejecutar("INSERT INTO EMISORES (EMPRESA, RFCEMISOR, LOGO) VALUES (@p0, 'XAXX010101000', @p1)", "SIN LOGO " & marca, Path.Combine(Datos, "falta.png"))
+        Dim c = Producto("C", 0, 0, 38, "99999.99", "1")
+        Dim mdi = IniciarSesion("admin", "admin")
+        Clic(mdi.btnRequisicion)
+        Dim f = MyProject.Forms.frmRequisicion
+        Elegir(f.cboEmisor, empresa)
+        Elegir(f.cboEmisor, "SIN LOGO " & marca)
+        For i = 1 To 41
+            f.cboDescripcion.SelectedIndex = -1
+            Elegir(f.cboDescripcion, c)
+        Next
+        Assert.Equal(3799999.62D, CDec(f.dgvRequisicion.Rows(0).Cells(8).Value))
+        Dim archivo = Path.Combine(Carpeta("Requisicion"), "RequisicionNum" & f.txtNoRequisicion.Text & ".pdf")
+        f.btnGenerar.PerformClick()
+        Esperar()
+
+        ' The 41st row opens page 2 below its header, and no page shows the other issuer's logo.
+        Dim lector As New PdfReader(archivo)
+        Dim pagina2 = Encoding.GetEncoding(1252).GetString(lector.GetPageContent(2))
+        Dim imagenes = lector.GetPageN(1).GetAsDict(PdfName.Resources).GetAsDict(PdfName.Xobject)
+        lector.Close()
+        Assert.Contains(" 600 Tm", pagina2)
+        Assert.DoesNotContain(" 750 Tm", pagina2)
+        Assert.Null(imagenes)
+    End Sub
+
+    <Fact>
     Public Sub PuntoDeVentaCobraYLaNotaSeLeePorSuCodigoDeBarras()
         Dim empresa = Emisor()
         Producto("V", 10, 1, 20, "60", "100")
@@ -362,12 +423,18 @@ Public Class ProductosPruebas
                             CStr(CInt(Mid(codigo, 9, 4))), Mid(codigo, 1, 2) & "/" & Mid(codigo, 3, 2) & "/" & Mid(codigo, 5, 4), "%" & marca)
         Assert.Equal({"SALIDA 2 PRUEBA V " & marca & " 100.00", "SALIDA 1 " & w & " 50.00"},
                      nota.Rows.Cast(Of DataRow).Select(Function(r) r(1) & " " & r(2) & " " & r(4) & " " & r(6)).ToArray())
+
+        ' Without IVA, an item added afterwards shows no IVA either.
+        f.chkIva.Checked = False
+        f.txtCode_Barras.Text = Barras("V")
+        Enter(f.txtCode_Barras)
+        Assert.Equal({"100", "0", "100"}, {f.txtImporte.Text, f.txtIva.Text, f.txtTotal.Text})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Cerrar()
         Ejecutar("DELETE FROM MOV_ALMACEN WHERE COD_BARRAS LIKE @p0 OR PRODUCTO LIKE @p0", "%" & marca)
         Ejecutar("DELETE FROM CATALOGO WHERE CODIGO LIKE @p0", "%" & marca)
-        Ejecutar("DELETE FROM EMISORES WHERE EMPRESA = @p0", "EMISOR " & marca)
+        Ejecutar("DELETE FROM EMISORES WHERE EMPRESA LIKE @p0", "% " & marca)
     End Sub
 End Class
