@@ -572,23 +572,10 @@ vsalir:
 
     ''' <summary>
     ''' VAT is 16% of the amount, e.g. 100 gives 16, and the total is 116 when the box is checked.
-    ''' When it is unchecked, VAT shows 0 and the total equals the amount.
+    ''' When it is unchecked, VAT shows 0 and the total equals the amount. It runs again when the
+    ''' checkbox changes, so the total follows it.
     ''' </summary>
-    Private Sub txtImporte_TextChanged(sender As Object, e As EventArgs) Handles txtImporte.TextChanged
-        vIVA = (CDbl(txtImporte.Text * 0.16))
-        If chkIva.Checked = True Then
-            txtIva.Text = vIVA
-            txtTotal.Text = CDbl(txtImporte.Text) + vIVA
-        Else
-            txtIva.Text = 0
-            txtTotal.Text = CDbl(txtImporte.Text)
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Same calculation, rerun when the checkbox changes so the total follows it.
-    ''' </summary>
-    Private Sub chkIva_CheckedChanged(sender As Object, e As EventArgs) Handles chkIva.CheckedChanged
+    Private Sub txtImporte_TextChanged(sender As Object, e As EventArgs) Handles txtImporte.TextChanged, chkIva.CheckedChanged
         vIVA = (CDbl(txtImporte.Text * 0.16))
         If chkIva.Checked = True Then
             txtIva.Text = vIVA

@@ -110,18 +110,23 @@ Public Class AdministracionPruebas
         Assert.Equal(0, Consulta("SELECT ID FROM USUARIOS WHERE Usuarios = @p0", Usuario).Rows.Count)
     End Sub
 
+    ''' <summary>Types a branch's required fields, with this test's issuer and country MX.</summary>
+    Private Sub LlenarSucursal(f As frmSucursales, nombre As String, serie As String, folioIngreso As String, folioEgreso As String)
+        f.cboNombre.Text = nombre
+        f.txtPais.Text = "MX"
+        Elegir(f.cboEmisor, Emisor)
+        f.txtSerie.Text = serie
+        f.txtFolioIngreso.Text = folioIngreso
+        f.txtFolioEgreso.Text = folioEgreso
+    End Sub
+
     <Fact>
     Public Sub UnaSucursalGuardadaYModificadaDaSerieYFolioALaFactura()
         Dim mdi = IniciarSesion("admin", "admin")
         Clic(mdi.btnSucursales)
         Dim f = MyProject.Forms.frmSucursales
         f.btnNuevo.PerformClick()
-        f.cboNombre.Text = Sucursal
-        f.txtPais.Text = "MX"
-        Elegir(f.cboEmisor, Emisor)
-        f.txtSerie.Text = "ADMP"
-        f.txtFolioIngreso.Text = "41"
-        f.txtFolioEgreso.Text = "7"
+        LlenarSucursal(f, Sucursal, "ADMP", "41", "7")
         f.btnGuardar.PerformClick()
         Elegir(f.cboNombre, Sucursal)
         f.btnModificar.PerformClick()
@@ -133,12 +138,7 @@ Public Class AdministracionPruebas
         ' After Nuevo no row is selected, and another branch's name is taken: neither changes a row.
         f.btnNuevo.PerformClick()
         f.btnModificar.PerformClick()
-        f.cboNombre.Text = Sucursal & " B"
-        f.txtPais.Text = "MX"
-        Elegir(f.cboEmisor, Emisor)
-        f.txtSerie.Text = "B"
-        f.txtFolioIngreso.Text = "1"
-        f.txtFolioEgreso.Text = "1"
+        LlenarSucursal(f, Sucursal & " B", "B", "1", "1")
         f.btnActualizar.PerformClick()
         Assert.Contains("Alerta | No se encontró el registro a modificar", Mensajes)
         f.btnCancelar.PerformClick()
