@@ -235,9 +235,12 @@ Public Class frmCatalogo
                 command.Parameters.AddWithValue("@preciou", txtPrecio.Text)
                 command.Parameters.AddWithValue("@preciov", txtPrecioVenta.Text)
 
-                ' The affected-row count is read but never tested, so "Registro Modificado" shows
-                ' even when no row matched the code.
+                ' A code edited after Modificar matches no row, and nothing is saved.
                 rowCount = command.ExecuteNonQuery
+                If rowCount = 0 Then
+                    MsgBox("No se encontró el registro a modificar", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Alerta")
+                    Exit Sub
+                End If
                 MsgBox("Registro Modificado", MsgBoxStyle.Information, "Aviso")
 
                 btnActualizar.Enabled = False

@@ -332,7 +332,7 @@ Partial Public Class frmFacturacion
     End Sub
     Private Sub dgvComplementos_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles dgvComplementos.RowsRemoved
         ' Keeps contComplementos in step with the rows removed from the grid.
-        contComplementos -= 1
+        contComplementos -= e.RowCount
     End Sub
     Private Sub chkComplemento_CheckedChanged(sender As Object, e As EventArgs) Handles chkComplemento.CheckedChanged
         If chkComplemento.Checked Then

@@ -407,6 +407,7 @@ Public Class frmHistorial
                 Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value & "||"
 
                 cargardatos()
+                If bolError = True Then Exit Sub
 
                 cargarEmisor()
 
@@ -1183,6 +1184,7 @@ Public Class frmHistorial
                 & "|" & Registros_XML("cfdi:Comprobante").Attributes("sello").Value & "|" &
                 Registros_XML("cfdi:Comprobante")("cfdi:Complemento")("tfd:TimbreFiscalDigital").Attributes("noCertificadoSAT").Value & "||"
                 cargardatos()
+                If bolError = True Then Exit Sub
 
                 cargarEmisor()
 
@@ -2156,6 +2158,8 @@ Public Class frmHistorial
         Catch ex As Exception
 
             MsgBox("Error" & ex.Message, MsgBoxStyle.Critical, "Error")
+            ' The PDF routines stop here, before they print the previous document's totals.
+            bolError = True
         Finally
             If cn.State = ConnectionState.Open Then
                 cn.Close()

@@ -226,15 +226,15 @@ Public Class frmInventario
     Private Sub btnEntrada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEntrada.Click
 
         'ENTRADA
-        If Not txtPiezas.Text = "" And Not txtDescripcionMovimiento.Text = String.Empty And Not cboTipoMovimiento.Text = String.Empty Then
+        ' Pieces and the loaded product's stock must be numbers, or the message below shows.
+        If IsNumeric(txtPiezas.Text) And IsNumeric(txtCantidad.Text) And Not txtDescripcionMovimiento.Text = String.Empty And Not cboTipoMovimiento.Text = String.Empty Then
 
             ' The type is matched by exact text. The combo accepts typed text, so a value outside
             ' the four items passes the empty check above, no branch runs, and no message appears.
             If cboTipoMovimiento.Text = "ENTRADA" Then
 
-                ' Assigning text to an Integer uses Visual Basic conversion. Non-numeric text
-                ' throws InvalidCastException out of the click handler. A decimal rounds to even,
-                ' so "2.5" becomes 2 and "3.5" becomes 4.
+                ' Assigning text to an Integer uses Visual Basic conversion. A decimal rounds to
+                ' even, so "2.5" becomes 2 and "3.5" becomes 4.
                 PIEZAS = txtPiezas.Text
                 ' STOCK comes from txtCantidad, the quantity shown by the last lookup, not a fresh
                 ' read. actualizar_CANTIDAD repeats the lookup afterwards, so the box matches the
@@ -764,9 +764,8 @@ Public Class frmInventario
 
                 doc.Open()
                 cb = dest.DirectContent
-                cb.BeginText()
                 ' The header bar runs from 40 to 580 across and 705 to 720 up. The white column
-                ' titles drawn at 710 sit inside it.
+                ' titles drawn at 710 sit inside it. It is drawn before the text block opens.
                 cb.SetColorStroke(New BaseColor(0, 74, 127))
                 cb.SetColorFill(New BaseColor(0, 74, 127))
                 color = New BaseColor(0, 74, 127)
@@ -776,6 +775,7 @@ Public Class frmInventario
                 cb.LineTo(580, 720)
                 cb.LineTo(40, 720)
                 cb.ClosePathFillStroke()
+                cb.BeginText()
                 cb.SetColorFill(BaseColor.WHITE)
                 bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                 cb.SetFontAndSize(bf, 9)
@@ -953,11 +953,14 @@ Public Class frmInventario
                                 ' numero" title sits at x+6 inside it. Labels and values run from
                                 ' x-8 down to x-80 in steps of 8, which the 120-point band step
                                 ' clears.
+                                ' A path may not stand inside a text block, which closes around each box.
+                                cb.EndText()
                                 cb.MoveTo(40, x)
                                 cb.LineTo(250, x)
                                 cb.LineTo(250, x + 20)
                                 cb.LineTo(40, x + 20)
                                 cb.Fill()
+                                cb.BeginText()
                                 cb.SetColorFill(BaseColor.WHITE)
                                 bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                                 cb.SetFontAndSize(bf, 9)
@@ -1020,11 +1023,13 @@ Public Class frmInventario
                                 Else
                                 End If
 
+                                cb.EndText()
                                 cb.MoveTo(310, x)
                                 cb.LineTo(520, x)
                                 cb.LineTo(520, x + 20)
                                 cb.LineTo(310, x + 20)
                                 cb.Fill()
+                                cb.BeginText()
                                 cb.SetColorFill(BaseColor.WHITE)
                                 bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                                 cb.SetFontAndSize(bf, 9)
@@ -1095,11 +1100,13 @@ Public Class frmInventario
                                 Else
                                 End If
 
+                                cb.EndText()
                                 cb.MoveTo(40, x)
                                 cb.LineTo(250, x)
                                 cb.LineTo(250, x + 20)
                                 cb.LineTo(40, x + 20)
                                 cb.Fill()
+                                cb.BeginText()
                                 cb.SetColorFill(BaseColor.WHITE)
                                 bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                                 cb.SetFontAndSize(bf, 9)
@@ -1155,11 +1162,13 @@ Public Class frmInventario
                                 Else
                                 End If
 
+                                cb.EndText()
                                 cb.MoveTo(310, x)
                                 cb.LineTo(520, x)
                                 cb.LineTo(520, x + 20)
                                 cb.LineTo(310, x + 20)
                                 cb.Fill()
+                                cb.BeginText()
                                 cb.SetColorFill(BaseColor.WHITE)
                                 bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, iTextSharp.text.Font.BOLD).BaseFont
                                 cb.SetFontAndSize(bf, 9)

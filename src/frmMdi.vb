@@ -122,7 +122,7 @@ Public Class frmMdi
     End Sub
 
     Private Sub btnFacturasEnPdf_Click(sender As System.Object, e As System.EventArgs) Handles btnFacturasEnPdf.Click
-        Shell("explorer.exe root =" & str.Trim & "\TALVEBEX\facturacion\", vbNormalFocus)
+        Shell("explorer.exe /root," & str.Trim & "\TALVEBEX\facturacion\", vbNormalFocus)
     End Sub
 
     Private Sub btnHistorial_Click(sender As System.Object, e As System.EventArgs) Handles btnHistorial.Click
@@ -348,8 +348,9 @@ Public Class frmMdi
     Private Sub btnGenerarXls_Click(sender As Object, e As EventArgs) Handles btnGenerarXls.Click
         MsgBox("Se esta generando el documento en Excel, no cerrar la aplicacion hasta que finalice", vbInformation, "Generacion de Excel")
         ' The argument reaches DoWork as e.Argument, which DoWork does not read. DoWork hands the
-        ' export to the UI thread, whose frmGraficador is the form on screen.
-        bgWorkGraficaExcel.RunWorkerAsync(2000)
+        ' export to the UI thread, whose frmGraficador is the form on screen. A click while the
+        ' export still runs starts no second one.
+        If Not bgWorkGraficaExcel.IsBusy Then bgWorkGraficaExcel.RunWorkerAsync(2000)
     End Sub
 
     ''' <summary>

@@ -27,8 +27,8 @@ Partial Public Class frmNomina
             SDA.SelectCommand.Parameters.AddWithValue("@nombre", nombreReceptor)
             SDA.Fill(bSource, "EMPLEADOS")
 
-            ' With no match, every field keeps what the previous employee left in it; with several
-            ' matches, only the first row is read.
+            ' With no match, the receiver's boxes are cleared; with several matches, only the first
+            ' row is read.
             If bSource.Tables("EMPLEADOS").DefaultView.Count > 0 Then
                 txtRfcReceptor.Text = bSource.Tables("EMPLEADOS").Rows(0)("RFC").ToString.Trim
                 txtCpReceptor.Text = bSource.Tables("EMPLEADOS").Rows(0)("CP").ToString.Trim
@@ -59,6 +59,24 @@ Partial Public Class frmNomina
                 vTipoJornada = bSource.Tables("EMPLEADOS").Rows(0)("TIPO_JORNADA").ToString.Trim
                 vTipoNomina = bSource.Tables("EMPLEADOS").Rows(0)("TIPO_NOMINA").ToString.Trim
                 vClaveEntidad = bSource.Tables("EMPLEADOS").Rows(0)("CLAVE_ENTIDAD").ToString.Trim
+            Else
+                txtRfcReceptor.Text = String.Empty
+                txtCpReceptor.Text = String.Empty
+                txtCalleReceptor.Text = String.Empty
+                txtColoniaReceptor.Text = String.Empty
+                txtEstadoReceptor.Text = String.Empty
+                txtMunicipioReceptor.Text = String.Empty
+                txtNoExtReceptor.Text = String.Empty
+                txtNoIntReceptor.Text = String.Empty
+                txtPaisReceptor.Text = String.Empty
+                email1 = String.Empty
+                txtNumEmpleado.Text = String.Empty
+                txtCurp.Text = String.Empty
+                txtNss.Text = String.Empty
+                txtDepartamento.Text = String.Empty
+                txtPuesto.Text = String.Empty
+                txtSalario.Text = String.Empty
+                txtSueldoDiario.Text = String.Empty
             End If
 
         Catch ex As Exception

@@ -306,7 +306,7 @@ Partial Public Class frmNomina
 
     End Sub
 
-    Private Sub cboNombreReceptor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboNombreReceptor.SelectedIndexChanged
+    Private Sub cboNombreReceptor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboNombreReceptor.SelectedIndexChanged, cboNombreReceptor.TextChanged
         cargarReceptor()
     End Sub
 End Class

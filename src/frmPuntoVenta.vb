@@ -191,11 +191,12 @@ vsalir:
     ''' <summary>
     ''' The order matters. The PDF, the movements and the stock update all read the grid, and the
     ''' first two also read the current folio, so the folio is advanced after they run and the grid
-    ''' is cleared last. An exception thrown by GeneraPDF, or movements that could not be saved,
-    ''' leave this handler before the folio or the stock is changed.
+    ''' is cleared last. An empty grid, an exception thrown by GeneraPDF, or movements that could
+    ''' not be saved leave this handler before the folio or the stock is changed.
     ''' </summary>
     Private Sub txtCobrar_Click(sender As Object, e As EventArgs) Handles txtCobrar.Click
         GeneraPDF()
+        If dgvPuntoDeVenta.RowCount = 0 Then Exit Sub
         If Not GuardarMovimiento() Then Exit Sub
         actualizar_numeroFolio()
         actualizar_CANTIDAD()
@@ -373,12 +374,12 @@ vsalir:
     End Sub
 
     ''' <summary>
-    ''' The amount in words is taken from txtTotal. An empty grid shows a notice and creates no
-    ''' file, but the Cobrar handler still carries on.
+    ''' The amount in words is taken from txtTotal, where an empty box counts as 0. An empty grid
+    ''' shows a notice and creates no file.
     ''' </summary>
     Public Sub GeneraPDF()
         Dim cantLetra As String
-        cantLetra = PrecioLetra(txtTotal.Text)
+        cantLetra = PrecioLetra(Val(txtTotal.Text))
         Dim strPath As String
 
         If dgvPuntoDeVenta.RowCount = 0 Then

@@ -1433,9 +1433,10 @@ Module modFacturacion
             cb.SetFontAndSize(bf, 8)
             cb.SetColorFill(ColorPrincipal)
 
-            ' The totals box is 85 points tall. With PosY at 100 or less, it moves to a new page
-            ' and is drawn 10 points down from y 750.
-            If PosY > 100 Then
+            ' The totals box is 85 points tall, and the boxes beside and below it reach 115 points
+            ' under PosY. With PosY at 150 or less, the rows' own limit, they would reach the
+            ' footer, so they move to a new page and are drawn 10 points down from y 750.
+            If PosY > 150 Then
                 PosY = PosY - 25
                 'CUADRO TOTALES
                 cb.MoveTo(470, PosY - 85)
@@ -2051,7 +2052,7 @@ Module modFacturacion
             cb.SetFontAndSize(bf, 8)
             cb.SetColorFill(ColorPrincipal)
 
-            If PosY > 100 Then
+            If PosY > 150 Then
                 PosY = PosY - 25
                 'CUADRO TOTALES
                 cb.MoveTo(470, PosY - 85)

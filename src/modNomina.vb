@@ -607,10 +607,11 @@ Module modNomina
             bf = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont
             cb.SetFontAndSize(bf, 8)
             cb.SetColorFill(RGB1)
-            ' The totals block reaches 108 points below the current cont: a 25-point drop plus the
-            ' signature line at 83. At 100 or less the whole block moves to a new page and is laid
-            ' out from y 750, 10 points lower than this branch.
-            If cont > 100 Then
+            ' The totals block reaches 115 points below the current cont: a 25-point drop, then the
+            ' signature line at 83 and the Régimen Fiscal box down to 90. At 150 or less, the rows'
+            ' own limit, it would reach the footer, so the whole block moves to a new page and is
+            ' laid out from y 750, 10 points lower than this branch.
+            If cont > 150 Then
                 cont = cont - 25
 
 
@@ -1305,8 +1306,8 @@ Module modNomina
             bf = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont
             cb.SetFontAndSize(bf, 8)
             cb.SetColorFill(RGB1)
-            ' Same 100-point limit and totals layout as the stamped receipt.
-            If cont > 100 Then
+            ' Same 150-point limit and totals layout as the stamped receipt.
+            If cont > 150 Then
                 cont = cont - 25
 
 
@@ -1749,8 +1750,8 @@ Module modNomina
             bf = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.BOLD).BaseFont
             cb.SetFontAndSize(bf, 7)
             cb.SetColorFill(iTextSharp.text.BaseColor.BLACK)
-            ' The footer is centered on x 300. Rows stop at y 150 and the totals at y 100, which
-            ' keeps them clear of it.
+            ' The footer is centered on x 300. Rows and the totals start above y 150, which keeps
+            ' them clear of it.
             cb.ShowTextAligned(iTextSharp.text.pdf.PdfContentByte.ALIGN_CENTER, "Este documento es una representación impresa de un CFDI, Ver. del comprobante: 3.2, Ver. del complemento 1.2", 300, 19, 0)
             bf = FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont
             cb.SetFontAndSize(bf, 6)

@@ -146,6 +146,17 @@ Public Class FacturacionPruebas
         Assert.Contains("($1,160.00)", TextoPdf(pdf))
         Assert.Equal("7", Emisor("FOLIO_INGRESO"))
         Assert.Equal(0, Consulta("SELECT * FROM FACTURACION WHERE RFC = @p0", rfcEmisor).Rows.Count)
+
+        ' With 17 rows, the last at y 156, the totals and the tax regime stay above the footer.
+        For vez = 1 To 16
+            AgregarConcepto(f, "1", "Servicio", "10")
+        Next
+        Clic(mdi.btnVizualizar)
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Dim paginas = Enumerable.Range(1, lector.NumberOfPages).Select(Function(p) Encoding.GetEncoding(1252).GetString(lector.GetPageContent(p))).ToArray()
+        lector.Close()
+        Dim alturas = RegularExpressions.Regex.Matches(String.Concat(paginas), "(-?[\d.]+) Tm\n\((?!Este|EL REG)").Cast(Of RegularExpressions.Match).Select(Function(m) CDbl(m.Groups(1).Value))
+        Assert.True(alturas.Min() > 30, "y " & alturas.Min())
     End Sub
 
     <Fact>

@@ -160,6 +160,12 @@ Public Class HistorialPruebas
         For Each parte In {"(" & Emisor & ")", "(RFC EMISOR: " & RfcEmisor & ")", "FACTURA_" & Marca & " 1)", "(||1.0|" & uuid & "|"}
             Assert.Contains(parte, texto)
         Next
+        ' A row whose amounts can't be read shows the error and writes no PDF with other totals.
+        Ejecutar("UPDATE FACTURACION SET TIPOCAMBIO = '' WHERE RFC = @p0", RfcEmisor)
+        File.Delete(pdf)
+        Clic(mdi.btnGenerarPdf)
+        Assert.Contains(Mensajes, Function(m) m.StartsWith("Error | Error"))
+        Assert.False(File.Exists(pdf))
 
         Dim recibo = TimbrarRecibo()
         Historial(mdi, recibo)

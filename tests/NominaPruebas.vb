@@ -143,6 +143,9 @@ Public Class NominaPruebas
         Assert.Equal(-1, nom.cboNombreReceptor.FindStringExact(empleado))
         Elegir(nom.cboNombreReceptor, empleado & " SUCURSAL")
         Assert.Equal("SUCU800101AB1", nom.txtRfcReceptor.Text)
+        ' A typed name that matches no employee leaves no other employee's data.
+        nom.cboNombreReceptor.Text = "NADIE " & marca
+        Assert.Equal("", nom.txtRfcReceptor.Text)
         nom.chkMatriz.Checked = True
         Assert.Equal({"N", "42"}, {nom.txtSerie.Text, nom.txtFolio.Text})
     End Sub
@@ -151,11 +154,26 @@ Public Class NominaPruebas
     Public Sub VizualizarReciboEscribeLaVistaPreviaSinTimbrar()
         Dim mdi = ReciboCapturado()
         Clic(mdi.btnVizualizarRecibo)
-        Assert.True(File.Exists(Path.Combine(Carpeta(), "Recibo Nomina_N42VistaPrevia.pdf")))
+        Dim pdf = Path.Combine(Carpeta(), "Recibo Nomina_N42VistaPrevia.pdf")
+        Assert.True(File.Exists(pdf))
         Assert.False(File.Exists(Path.Combine(Carpeta(), "Recibo Nomina_N42.xml")))
         Assert.Equal(0, Consulta("SELECT * FROM FACTURACION WHERE RFC = @p0", rfc).Rows.Count)
         Assert.Equal("41", Consulta("SELECT FOLIO_EGRESO FROM EMISORES WHERE RFCEMISOR = @p0", rfc).Rows(0)(0))
         Assert.Contains("Aviso | PDF generado correctamente", Mensajes)
+
+        ' With 12 perceptions, the last at y 176, and no deductions, the totals and the signature
+        ' stay above the footer.
+        Dim nom = MyProject.Forms.frmNomina
+        nom.dgvDeducciones.Rows.Clear()
+        For vez = 1 To 10
+            Fila(mdi, 2, nom.cboDescripcion, If(vez Mod 2 = 0, "001", "002"), True, nom.txtImporteGravado, "10")
+        Next
+        Clic(mdi.btnVizualizarRecibo)
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Dim paginas = Enumerable.Range(1, lector.NumberOfPages).Select(Function(p) Text.Encoding.GetEncoding(1252).GetString(lector.GetPageContent(p))).ToArray()
+        lector.Close()
+        Dim firma = Text.RegularExpressions.Regex.Match(String.Concat(paginas), "(-?[\d.]+) Tm\n\(Firma:")
+        Assert.True(CDbl(firma.Groups(1).Value) > 30, "Firma en y " & firma.Groups(1).Value)
     End Sub
 
     <Fact>

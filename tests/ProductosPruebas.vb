@@ -101,6 +101,9 @@ Public Class ProductosPruebas
         Return codigo.ToString().Trim("*"c)
     End Function
 
+    ''' <summary>A path (x y m, x y l) between BT and ET, which a PDF does not allow.</summary>
+    Private Const TrazoEnTexto As String = "BT\n(?:(?!ET\n).*\n)*?[-\d.]+ [-\d.]+ [ml]\n"
+
     Private Function Carpeta(nombre As String) As String
         Return Path.Combine(Datos, "TALVEBEX", nombre)
     End Function
@@ -160,6 +163,14 @@ Public Class ProductosPruebas
         f.btnActualizar.PerformClick()
         Esperar()
         Assert.Equal(16.25D, Consulta("SELECT PRECIOV FROM CATALOGO WHERE CODIGO = @p0", "C" & marca).Rows(0)(0))
+        ' A code edited after Modificar matches no row: nothing is saved, and the user is told.
+        f.btnModificar.PerformClick()
+        f.txtCodigo.Text = "D" & marca
+        Mensajes.Clear()
+        f.btnActualizar.PerformClick()
+        Assert.Equal({"Alerta | No se encontró el registro a modificar"}, Mensajes)
+        Assert.Equal(1, Consulta("SELECT * FROM CATALOGO WHERE CODIGO = @p0", "C" & marca).Rows.Count)
+        f.btnCancelar.PerformClick()
 
         Elegir(f.cboDescripcion, descripcion)
         f.btnBorrar.PerformClick()
@@ -224,6 +235,12 @@ Public Class ProductosPruebas
         Dim mdi = IniciarSesion("admin", "admin")
         Clic(mdi.btnInventario)
         Dim f = MyProject.Forms.frmInventario
+        ' A movement before a product is loaded asks for the fields.
+        f.cboTipoMovimiento.Text = "ENTRADA"
+        f.txtPiezas.Text = "3"
+        f.txtDescripcionMovimiento.Text = "sin producto"
+        f.btnEntrada.PerformClick()
+        Assert.Equal({"Error | Llena todos los campos"}, Mensajes)
         f.txtCode_Barras.Text = Barras("I")
         Enter(f.txtCode_Barras)
         Assert.Equal("5", f.txtCantidad.Text)
@@ -288,6 +305,7 @@ Public Class ProductosPruebas
         Dim texto = TextoPdf(Path.Combine(Carpeta("Inventarios"), "Inventario" & Format(Today, "ddMMyyyy") & ".pdf"))
         Assert.Contains("(S" & marca & ")", texto)
         Assert.Contains("(T" & marca & ")", texto)
+        Assert.DoesNotMatch(TrazoEnTexto, texto)
     End Sub
 
     <Fact>
@@ -313,6 +331,7 @@ Public Class ProductosPruebas
         Assert.Contains("(Movimientos del Mes de Enero y A", texto)
         Assert.Contains("(21/01/2011)", texto)
         Assert.DoesNotContain("(05/11/2011)", texto)
+        Assert.DoesNotMatch(TrazoEnTexto, texto)
 
         Dim csv = Path.Combine(Datos, "excel", "Movimientos del Mes.csv")
         File.Delete(csv)
@@ -396,6 +415,11 @@ Public Class ProductosPruebas
         Clic(mdi.btnPuntoVenta)
         Dim f = MyProject.Forms.frmPuntoVenta
         Dim folio = f.txtNoFolio.Text
+        ' Cobrar with nothing to charge shows the notice, twice, and keeps the folio.
+        f.txtCobrar.PerformClick()
+        f.txtCobrar.PerformClick()
+        Assert.Equal({"Aviso | No se encontraron Registros", "Aviso | No se encontraron Registros"}, Mensajes)
+        Assert.Equal(folio, f.txtNoFolio.Text)
         Elegir(f.cboEmisor, empresa)
         For i = 1 To 2
             f.txtCode_Barras.Text = Barras("V")
