@@ -152,10 +152,7 @@ Public Class FacturacionPruebas
             AgregarConcepto(f, "1", "Servicio", "10")
         Next
         Clic(mdi.btnVizualizar)
-        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
-        Dim paginas = Enumerable.Range(1, lector.NumberOfPages).Select(Function(p) Encoding.GetEncoding(1252).GetString(lector.GetPageContent(p))).ToArray()
-        lector.Close()
-        Dim alturas = RegularExpressions.Regex.Matches(String.Concat(paginas), "(-?[\d.]+) Tm\n\((?!Este|EL REG)").Cast(Of RegularExpressions.Match).Select(Function(m) CDbl(m.Groups(1).Value))
+        Dim alturas = RegularExpressions.Regex.Matches(Programa.TextoPdf(pdf), "(-?[\d.]+) Tm\n\((?!Este|EL REG)").Cast(Of RegularExpressions.Match).Select(Function(m) CDbl(m.Groups(1).Value))
         Assert.True(alturas.Min() > 30, "y " & alturas.Min())
     End Sub
 

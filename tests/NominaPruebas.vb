@@ -169,10 +169,7 @@ Public Class NominaPruebas
             Fila(mdi, 2, nom.cboDescripcion, If(vez Mod 2 = 0, "001", "002"), True, nom.txtImporteGravado, "10")
         Next
         Clic(mdi.btnVizualizarRecibo)
-        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
-        Dim paginas = Enumerable.Range(1, lector.NumberOfPages).Select(Function(p) Text.Encoding.GetEncoding(1252).GetString(lector.GetPageContent(p))).ToArray()
-        lector.Close()
-        Dim firma = Text.RegularExpressions.Regex.Match(String.Concat(paginas), "(-?[\d.]+) Tm\n\(Firma:")
+        Dim firma = Text.RegularExpressions.Regex.Match(TextoPdf(pdf), "(-?[\d.]+) Tm\n\(Firma:")
         Assert.True(CDbl(firma.Groups(1).Value) > 30, "Firma en y " & firma.Groups(1).Value)
     End Sub
 

@@ -64,17 +64,6 @@ Public Class ProductosPruebas
         Lanzar(caja, "OnKeyDown", New KeyEventArgs(Keys.Enter))
     End Sub
 
-    ''' <summary>The content streams of every page of a PDF, where its text shows as (text) Tj.</summary>
-    Private Shared Function TextoPdf(archivo As String) As String
-        Dim lector As New PdfReader(archivo)
-        Dim sb As New StringBuilder
-        For p = 1 To lector.NumberOfPages
-            sb.Append(Encoding.GetEncoding(1252).GetString(lector.GetPageContent(p)))
-        Next
-        lector.Close()
-        Return sb.ToString()
-    End Function
-
     ''' <summary>
     ''' Reads back the Code 39 barcode that a PDF's first page shows: its image 44 pixels high
     ''' (30 of bars, 14 of caption), scanned along a row of bars, 1 pixel a narrow element.

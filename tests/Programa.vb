@@ -88,6 +88,17 @@ Public Module Programa
         Return File.ReadAllText(registro)
     End Function
 
+    ''' <summary>The content streams of every page of a PDF, where its text shows as (text) Tj.</summary>
+    Public Function TextoPdf(archivo As String) As String
+        Dim lector As New iTextSharp.text.pdf.PdfReader(archivo)
+        Dim sb As New Text.StringBuilder
+        For p = 1 To lector.NumberOfPages
+            sb.Append(Text.Encoding.GetEncoding(1252).GetString(lector.GetPageContent(p)))
+        Next
+        lector.Close()
+        Return sb.ToString()
+    End Function
+
     Public Function Consulta(sql As String, ParamArray valores() As Object) As DataTable
         Iniciar()
         Using cn As New MySqlConnection(modFacturacion.strconexion)
